@@ -1,0 +1,103 @@
+' ArchiveObject.vb: Helpers to copy, move, delete, rename archives and create shortcuts to them
+Option Explicit On
+Imports System.Runtime.InteropServices
+Module ArchiveManager
+#Region "API"
+    ' ShellExecute to open URL in browser
+    Public Declare Function ShellExecute _
+    Lib "shell32.dll" Alias "ShellExecuteA" _
+    (ByVal hwnd As Long, _
+    ByVal lpOperation As String, _
+    ByVal lpFile As String, _
+    ByVal lpParameters As String, _
+    ByVal lpDirectory As String, _
+    ByVal nShowCmd As Long) As Long
+
+
+    ' Import the function CopyFile, MoveFile and DeleteFile from Win32 API
+    ' CharSet = CharSet.Auto allows marshalling Strings to be done automatically
+    Declare Auto Function CopyF Lib "KERNEL32.DLL" Alias "CopyFile" _
+        (ByVal a As String, ByVal s As String, ByVal d As Boolean) As Boolean
+
+    ''' <summary>
+    ''' MoveFile fails when the destination already exists.
+    ''' </summary>
+    Declare Auto Function MoveF Lib "KERNEL32.DLL" Alias "MoveFile" _
+        (ByVal a As String, ByVal s As String) As Boolean
+
+    Declare Auto Function DeleteF Lib "KERNEL32.DLL" Alias "DeleteFile" _
+        (ByVal a As String) As Boolean
+#End Region
+    ' Not used functions that manage the archives
+#Region "Rename Archiver"
+    Sub RenameArchive(OldName As String, NewName As String)
+        ' Rename raises an error on failure instead of returning a result.
+        Rename(OldName, NewName)
+    End Sub
+#End Region
+
+#Region "Copy Archiver"
+    Sub CopyArchive(archive As String, destinationArchive As String, Optional ByVal silent As Boolean = False)
+        Dim success As Boolean
+        ' False lets CopyFile overwrite an existing destination file.
+        success = CopyF(archive, destinationArchive, False)
+        If Not silent Then
+            If success Then
+                MsgBox("The file was copied successfully.", MsgBoxStyle.Information, "Copying file...")
+            Else
+                MsgBox("The file could not be copied.", MsgBoxStyle.Information, "Copying file...")
+            End If
+        End If
+    End Sub
+#End Region
+
+#Region "Create shortcut"
+    Sub CreateShortCut(shortCutPath As String, archiveForShortCut As String)
+        Dim shell As Object = New Object, sc As Object = New Object
+        Dim path As String = New String("")
+        shell = CreateObject("WScript.Shell")
+        path = shell.SpecialFolders("Desktop")
+        ' The .lnk name is shortCutPath up to its last dot, e.g. "C:\a\data.zip" gives
+        ' "C:\a\data.lnk". A path with no dot makes Substring throw.
+        sc = shell.CreateShortcut(shortCutPath.Substring(0, shortCutPath.LastIndexOf(".")) + ".lnk")
+        sc.Description = ""
+        sc.TargetPath = archiveForShortCut
+        sc.WindowStyle = 3 'A Maximized window.
+        sc.Save()
+    End Sub
+#End Region
+
+#Region "Move Archiver"
+    ''' <summary>
+    ''' Always shows a message box, with no silent option, and returns the MoveFile result.
+    ''' </summary>
+    Function MoveArchive(archive As String, destinationarchive As String) As Boolean
+        Dim success As Boolean
+        success = MoveF(archive, destinationarchive)
+        If success Then
+            MsgBox("The file was moved successfully.", MsgBoxStyle.Information, "Moving file..")
+            Return True
+        Else
+            MsgBox("The file could not be moved.", MsgBoxStyle.Information, "Moving file..")
+            Return False
+        End If
+    End Function
+#End Region
+
+#Region "Delete Archiver"
+    ''' <summary>
+    ''' silent only hides the message boxes; the return value is the DeleteFile result either way.
+    ''' </summary>
+    Function DeleteArchive(archive As String, Optional ByVal silent As Boolean = False) As Boolean
+        Dim success As Boolean
+        success = DeleteF(archive)
+        If success Then
+            If Not silent Then MsgBox("The file was deleted successfully.", MsgBoxStyle.Information, "Deleting file...")
+            Return True
+        Else
+            If Not silent Then MsgBox("The file could not be deleted.", MsgBoxStyle.Information, "Deleting file...")
+            Return False
+        End If
+    End Function
+#End Region
+End Module

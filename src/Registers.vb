@@ -1,0 +1,95 @@
+Imports Microsoft.Win32
+
+Public Class Registers
+
+    Dim Reg1 As RegistryKey
+    Dim Reg2 As RegistryKey
+    Dim RegisterNameValues() As String
+    'Sub New
+    Sub New()
+        Reg1 = Registry.CurrentUser
+        InitializeAttributes()
+    End Sub
+    'Sub InitializeAttributes
+    Private Sub InitializeAttributes()
+
+        ' CreateSubKey makes sure the key path exists before OpenRegister opens it.
+        Reg2 = Reg1.CreateSubKey("Software").CreateSubKey("WinZip").CreateSubKey("Favorites")
+        CloseRegister()
+        OpenRegister()
+    End Sub
+    'Sub CloseRegister
+    Private Sub CloseRegister()
+
+        Reg1.Close()
+        Reg2.Close()
+    End Sub
+    'Sub OpenRegister
+    Private Sub OpenRegister()
+
+        ' The key is reopened for writing on each call, so the value names are read fresh before
+        ' every change.
+        Reg2 = Reg1.OpenSubKey("Software\WinZip\Favorites", True)
+        RegisterNameValues = Reg2.GetValueNames()
+    End Sub
+    'Function WriteFavorite
+    Public Function WriteFavorite(ByVal DirectoryName As String) As Boolean
+        Dim i As Integer = 0
+        Dim NewRegisterName As String
+
+        OpenRegister()
+        If RegisterNameValues.Length > 0 Then
+            For j As Integer = 0 To RegisterNameValues.Length - 1
+                ' A directory that is already stored returns False and writes nothing.
+                If (DirectoryName = Reg2.GetValue(RegisterNameValues(j))) Then
+                    MsgBox("Such directory already exists", MsgBoxStyle.Information, "Adding to favorite")
+                    Return False
+                End If
+            Next j
+            ' Str adds a leading space, so names look like "WIZDIR 3". Skipping 7 characters
+            ' leaves "3", and the next name is "WIZDIR 4". Only the last name in GetValueNames
+            ' order is read.
+            Dim temp As String = RegisterNameValues(RegisterNameValues.Length - 1).Substring(7)
+            If Int(temp) > i Then
+                i = Int(temp)
+            End If
+        Else
+            i = 0
+        End If
+        i = i + 1
+        NewRegisterName = "WIZDIR" + Str(i)
+        Reg2.SetValue(NewRegisterName, DirectoryName)
+        CloseRegister()
+        Return True
+    End Function
+    'Sub DeleteFavorite
+    Public Sub DeleteFavorite(ByVal FavoriteName As String)
+
+        OpenRegister()
+        If RegisterNameValues.Length > 0 Then
+            For i As Integer = 0 To RegisterNameValues.Length - 1
+                ' Every value whose data matches is removed, not just the first.
+                If Reg2.GetValue(RegisterNameValues(i)) = FavoriteName Then
+                    Reg2.DeleteValue(RegisterNameValues(i))
+                End If
+            Next i
+        End If
+        CloseRegister()
+    End Sub
+    'Function GetFavorites
+    Public Function GetFavorites() As String()
+        Dim i As Integer
+        Dim Favorites() As String
+
+        OpenRegister()
+        ' With no values this is ReDim(-1), which gives an empty array.
+        ReDim Favorites(RegisterNameValues.Length - 1)
+        If RegisterNameValues.Length > 0 Then
+            For i = 0 To RegisterNameValues.Length - 1
+                Favorites(i) = New String(Reg2.GetValue(RegisterNameValues(i)))
+            Next i
+        End If
+        CloseRegister()
+        Return Favorites
+    End Function
+End Class
