@@ -131,9 +131,10 @@ Module ModuleGUI
           ElseIf CType(y, ListViewItem).SubItems.Count <= col Then
             iComp = 1
           Else
-            ' A "..." entry returns before the Descending negation, so it comes first in either
-            ' order.
+            ' A "..." entry, on either side, returns before the Descending negation, so it comes
+            ' first in either order.
             If CType(x, ListViewItem).SubItems.Item(col).Text = "..." Then Return -1
+            If CType(y, ListViewItem).SubItems.Item(col).Text = "..." Then Return 1
             iComp = String.Compare(CType(x, ListViewItem).SubItems.Item(col).Text, CType(y, ListViewItem).SubItems.Item(col).Text)
           End If
           ''Integer sort

@@ -1,0 +1,25 @@
+Public Class ListItemSorterTests
+    Private Shared Function Row(ByVal ParamArray cells() As String) As ListViewItem
+        Return New ListViewItem(cells)
+    End Function
+
+    Private Shared Function Order(ByVal column As Integer, ByVal ord As SortOrder, ByVal type As Integer, ByVal ParamArray rows() As ListViewItem) As String
+        Array.Sort(rows, New Archiver.ModuleGUI.ListItemSorter(column, ord, type))
+        Return String.Join(",", Array.ConvertAll(rows, Function(r) r.SubItems(column).Text))
+    End Function
+
+    <Fact>
+    Public Sub SortsTextNumbersAndDatesEitherWay()
+        Assert.Equal("a,b,c", Order(0, SortOrder.Ascending, 0, Row("c"), Row("a"), Row("b")))
+        Assert.Equal("c,b,a", Order(0, SortOrder.Descending, 0, Row("c"), Row("a"), Row("b")))
+        Assert.Equal("2,10,33", Order(1, SortOrder.Ascending, 1, Row("x", "10"), Row("y", "33"), Row("z", "2")))
+        Dim d1 = New Date(2020, 1, 2).ToString(), d2 = New Date(2021, 5, 6).ToString()
+        Assert.Equal(d1 & "," & d2, Order(1, SortOrder.Ascending, 2, Row("x", d2), Row("y", d1)))
+    End Sub
+
+    <Fact>
+    Public Sub KeepsTheUpRowFirstInBothOrders()
+        Assert.Equal("...,a,b", Order(0, SortOrder.Ascending, 0, Row("b"), Row("..."), Row("a")))
+        Assert.Equal("...,b,a", Order(0, SortOrder.Descending, 0, Row("b"), Row("..."), Row("a")))
+    End Sub
+End Class
