@@ -21,6 +21,17 @@ Public Class SelectFilesToAdd
     ''' </summary>
     Private Shared Event1 As New System.Threading.ManualResetEvent(True)
 
+    ''' <summary>
+    ''' Adds files to archiveFileName, a new archive or an open one; they go into folderInArchive,
+    ''' the folder of the archive that is shown ("" for its root).
+    ''' </summary>
+    Public Sub New(ByVal archiveFileName As String, ByVal isNewArchive As Boolean, ByVal folderInArchive As String)
+        InitializeComponent()
+        FileName = archiveFileName
+        ArchiveType = ArchiveModule.GetArchiveType(archiveFileName)
+        CurFolder = folderInArchive
+    End Sub
+
     Private Sub SelectFilesToAdd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ExpTreeLib.SystemImageListManager.SetListViewImageList(lv1, True, False)
         ExpTreeLib.SystemImageListManager.SetListViewImageList(lv1, False, False)

@@ -21,7 +21,16 @@ Public Class ShellCompress
 
     Public Event finishedArchiving(ByVal file As String)
 
-    Private Sub SelectFilesToAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ''' <summary>Compresses the files and folders a desktop shell passes; a folder as "folder\*.*".</summary>
+    Public Sub New(ByVal shellFiles As ArrayList)
+        InitializeComponent()
+        Files = New ArrayList
+        For Each item As String In shellFiles
+            Files.Add(If(IO.Directory.Exists(item), item & "\*.*", item))
+        Next
+    End Sub
+
+    Private Sub SelectFilesToAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cbAction.SelectedIndex = 0
         cbCompressionMethod.SelectedIndex = 0
         cbCompression.SelectedIndex = 0

@@ -19,6 +19,7 @@ Public Class frmFTPTransfer
         Success = 0
         mError = -1
         Canceled = 1
+        NoFiles = 2
     End Enum
 
     Private TotalBytes As Long

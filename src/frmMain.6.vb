@@ -183,6 +183,32 @@ Partial Public Class frmMain
         End If
     End Sub
 
+    Private Sub mnuEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEdit.Click
+        If Me.dlgOpenJob.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
+            Return
+        End If
+        Dim JobData As JobDataStruct = JobDataStruct.Open(Me.dlgOpenJob.FileName)
+        If JobData Is Nothing Then
+            MessageBox.Show(Me, "An error was encountered while trying to open the job file", "EasyZip Job", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
+        Dim f As New frmJob
+        f.EditJob = True
+        f.JobData = JobData
+        If f.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
+            Return
+        End If
+        ' The changed job gets its next start time anew, as a new job does, and the schedule is
+        ' read again so that it holds the job once, as changed.
+        JobData.NextStartTime = New Date(0)
+        Me.RescheduleJob(JobData)
+        Me.AddJobToSchedule(JobData)
+        If JobData.Save = False Then
+            MessageBox.Show(Me, "An error was encountered while trying to save the job file", "EasyZip Job", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        Me.ResetJobsSchedules()
+    End Sub
+
     Private Sub mnuRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRun.Click
         If Me.dlgOpenJob.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
             Return
@@ -446,7 +472,7 @@ Partial Public Class frmMain
                             End If
                         Case frmFTPTransfer.ResultType.mError
                             If ShowMsg Then MessageBox.Show(Me, "An error was encountered while transfering the files to the Ftp Server", "EasyZip Job", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        Case frmFTPTransfer.ResultType.Cancelled
+                        Case frmFTPTransfer.ResultType.Canceled
                             'do nothing, the message can be already shown in the form...
                         Case frmFTPTransfer.ResultType.NoFiles
                             'do nothing, the message can be already shown in the form...
@@ -673,7 +699,7 @@ Partial Public Class frmMain
                 ' odd values add 30 minutes, so 19 means 9:30.
                 MinutesOffset = 30 * (.ScheduleTime Mod 2) 'Calculate the min the job must start
                 Select Case .ScheduleType
-                    Case JobDataStruct.ScheduleType.sDaily
+                    Case JobDataStruct.ScheduleTypeEnum.sDaily
                         'Reset to start of day
                         'add days
                         ts = New TimeSpan(.ScheduleDays, -dtNow.Hour, -dtNow.Minute, -dtNow.Second)
@@ -687,7 +713,7 @@ Partial Public Class frmMain
                             _nextRun = _nextRun.AddDays(1)
                         Loop
                         NextRunTime = _nextRun
-                    Case JobDataStruct.ScheduleType.sWeekly
+                    Case JobDataStruct.ScheduleTypeEnum.sWeekly
                         ' When today's start time has been reached, the search begins tomorrow so
                         ' the run just made is not picked again.
                         If dtNow.Hour * 60 + dtNow.Minute >= daysSkip * 60 + MinutesOffset Then
@@ -714,7 +740,7 @@ Partial Public Class frmMain
                             End If
                             DOW += 1
                         Loop While DOW <= 13
-                    Case JobDataStruct.ScheduleType.sMonthly
+                    Case JobDataStruct.ScheduleTypeEnum.sMonthly
                         DOM = 0
                         Do
                             ' On later passes the base becomes midnight on the first of the next

@@ -145,6 +145,47 @@ Partial Public Class frmMain
 
         Public NextStartTime As DateTime
 
+        ''' <summary>The archive name suffixes, in the order of frmJob's list.</summary>
+        Public Enum FileAppendType
+            aNone
+            aDateDash
+            aDateFull
+            aDateTime
+            aDateTimeShort
+            aWeekDayName
+        End Enum
+
+        ''' <summary>The folder information stored with the files: None, Relative, Full.</summary>
+        Public Enum PathOrigin
+            oNone
+            oCommon
+            oSource
+        End Enum
+
+        ''' <summary>The schedule kinds as frmJobSchedule stores them; 0 is Never.</summary>
+        Public Enum ScheduleTypeEnum
+            sNever
+            sDaily
+            sWeekly
+            sMonthly
+        End Enum
+
+        ''' <summary>A new job kept in FileName, with the values its dialogs start from.</summary>
+        Public Sub New(ByVal FileName As String)
+            Me.FileName = FileName
+            Name = Path.GetFileNameWithoutExtension(FileName)
+            ArchiveName = Name & ".zip"
+            ArchiveFolder = Path.GetDirectoryName(FileName) & "\"
+            Files = New String() {}
+            FiltersInclude = New String() {"*.*"}
+            FTPServer = "" : FTPUploadFolder = "" : FTPUserID = "" : FTPPassword = ""
+            FTPDefPort = True
+            FTPPort = 21
+            ScheduleDays = 1
+            ScheduleMonthlyOnDay = True
+            ScheduleMonthlyDay = 1
+        End Sub
+
         Public Function Save() As Boolean
             Dim FS As Stream = Nothing
             Try
