@@ -25,7 +25,7 @@ Namespace Xceed.FileSystem
     End Class
 
     Public Class ItemIsReadOnlyException
-        Inherits FileSystemIOException
+        Inherits IOException
         Public Sub New(ByVal message As String)
             MyBase.New(message)
         End Sub

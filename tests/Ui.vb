@@ -1,0 +1,89 @@
+Imports System.Reflection
+
+''' <summary>Answers the modal dialogs a job opens, from the UI loop that waits on them.</summary>
+Public Module Ui
+    ''' <summary>Runs answer once on the first visible form that fits, when the UI loop is idle.</summary>
+    Public Sub OnOpen(ByVal fits As Func(Of Form, Boolean), ByVal answer As Action(Of Form))
+        Dim handler As EventHandler = Nothing
+        handler = Sub(s, e)
+                      For Each f As Form In Application.OpenForms
+                          If f.Visible AndAlso fits(f) Then
+                              RemoveHandler Application.Idle, handler
+                              answer(f)
+                              Exit For
+                          End If
+                      Next
+                  End Sub
+        AddHandler Application.Idle, handler
+    End Sub
+
+    Public Sub OnOpen(Of T As Form)(ByVal answer As Action(Of T))
+        OnOpen(Function(f) TypeOf f Is T, Sub(f) answer(CType(f, T)))
+    End Sub
+
+    ''' <summary>Closes the next message box, handing its text to the caller.</summary>
+    Public Sub OnMessage(Optional ByVal seen As Action(Of String) = Nothing, Optional ByVal result As DialogResult = DialogResult.OK)
+        OnOpen(Function(f) f.GetType().Name = "MessageBoxForm",
+               Sub(f)
+                   Dim text As String = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                   If seen IsNot Nothing Then seen(text)
+                   f.DialogResult = result
+                   f.Close()
+               End Sub)
+    End Sub
+
+    ''' <summary>Lets the UI loop run the events that are waiting.</summary>
+    Public Sub Pump()
+        For i As Integer = 1 To 5
+            Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>Clicks a control as the user does, shown or not.</summary>
+    Public Sub Click(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
+        Pump()
+    End Sub
+
+    ''' <summary>A folder of the test's own with a.txt, b.log and docs\c.txt.</summary>
+    Public Function MakeFiles() As String
+        Dim work As String = Path.Combine(Path.GetTempPath(), "archiver-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(work, "src", "docs"))
+        File.WriteAllText(Path.Combine(work, "src", "a.txt"), "alpha")
+        File.WriteAllText(Path.Combine(work, "src", "b.log"), "bravo")
+        File.WriteAllText(Path.Combine(work, "src", "docs", "c.txt"), "charlie")
+        Return work
+    End Function
+
+    ''' <summary>A zip at path holding the files of MakeFiles, built as the program builds one.</summary>
+    Public Function MakeZip(ByVal work As String, ByVal name As String) As String
+        Dim zip As String = Path.Combine(work, name)
+        Dim attributes As New Archiver.ArchiverAttributes
+        Dim src As String = Path.Combine(work, "src")
+        attributes.SetAttributes(6, 8, 0, zip, New ArrayList From {Path.Combine(src, "a.txt"), Path.Combine(src, "b.log"), Path.Combine(src, "docs") & "\*.*"}, True, 0, False)
+        Dim progress As New Archiver.ArchiverWithProgressForm("Archiving ", attributes)
+        progress.Show()
+        progress.ArchivateOrUpdate()
+        Return zip
+    End Function
+
+    ''' <summary>The names in an archive, sorted, as "\a.txt,\docs\c.txt".</summary>
+    Public Function Entries(ByVal archive As String) As String
+        Dim names As New List(Of String)
+        For Each f As Xceed.FileSystem.AbstractFile In Archiver.ArchiveModule.OpenArchiveFile(archive).GetFiles(True)
+            names.Add(f.FullName)
+        Next
+        names.Sort(StringComparer.Ordinal)
+        Return String.Join(",", names)
+    End Function
+
+    ''' <summary>A main window as MainModule starts it, past the licence status dialog.</summary>
+    Public Function StartMain() As Archiver.frmMain
+        OnOpen(Of frmStatus)(Sub(f) f.Close())
+        Dim main As New Archiver.frmMain(True)
+        Archiver.MainModule.mainForm = main
+        main.Show()
+        Pump()
+        Return main
+    End Function
+End Module
