@@ -636,7 +636,7 @@ Partial Public Class frmMain
         ' Commands can request a listing reload. The flag is reset so the next change does not
         ' reload again.
         If updateArchiveList Then
-            Me.UpdateFileList()
+            If Archive IsNot Nothing Then Me.UpdateFileList()
             updateArchiveList = False
             Me.RefreshSortMenus()
         End If

@@ -338,7 +338,8 @@ Namespace Xceed.FileSystem
                 zf.BeginUpdate()
                 For Each name As String In removed
                     For Each n As String In New String() {name.Replace("\", "/"), name.Replace("\", "/") & "/"}
-                        If zf.GetEntry(n) IsNot Nothing Then zf.Delete(n)
+                        Dim z As SZip.ZipEntry = zf.GetEntry(n)
+                        If z IsNot Nothing Then zf.Delete(z)
                     Next
                 Next
                 zf.Password = If(EncryptionPassword = "", Nothing, EncryptionPassword)
@@ -346,7 +347,7 @@ Namespace Xceed.FileSystem
                 For Each e As ArchiveEntry In Entries.Values
                     If e.Data Is Nothing Then Continue For
                     Dim n As String = e.Name.Replace("\", "/") & If(e.IsFolder, "/", "")
-                    If zf.GetEntry(n) IsNot Nothing Then zf.Delete(n)
+                    If zf.GetEntry(n) IsNot Nothing Then zf.Delete(zf.GetEntry(n))
                     If e.IsFolder Then
                         zf.AddDirectory(n)
                     Else

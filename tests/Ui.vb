@@ -42,7 +42,6 @@ Public Module Ui
     ''' <summary>Clicks a control as the user does, shown or not.</summary>
     Public Sub Click(ByVal control As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
-        Pump()
     End Sub
 
     ''' <summary>A folder of the test's own with a.txt, b.log and docs\c.txt.</summary>

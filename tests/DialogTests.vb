@@ -1,0 +1,162 @@
+Imports Archiver
+Imports Xceed.FileSystem
+
+''' <summary>The Add, Extract, Delete, Configuration, Make .Exe and password dialogs, as the program builds them.</summary>
+Public Class DialogTests
+    Private ReadOnly work As String = MakeFiles()
+
+    ''' <summary>Picks a folder in SelectFilesToAdd's tree and archives every item it lists.</summary>
+    Private Sub AddThroughTheDialog(ByVal zip As String, Optional ByVal password As String = Nothing)
+        Dim dialog As New SelectFilesToAdd(zip, True, "")
+        dialog.Show()
+        Pump()
+        Assert.True(dialog.ExpTree1.ExpandANode(Path.Combine(work, "src")))
+        Pump()
+        Dim listed As New List(Of String)
+        For Each item As ListViewItem In dialog.lv1.Items
+            listed.Add(item.Text)
+            item.Selected = True
+        Next
+        Assert.Equal({"docs", "a.txt", "b.log"}, listed)
+        If password IsNot Nothing Then
+            dialog.cbxPassword.Checked = True
+            OnOpen(Of frmSetPassword)(Sub(f)
+                                          f.txtPassword.Text = password
+                                          Click(f.btnOk)
+                                      End Sub)
+            Click(dialog.btnPassword)
+        End If
+        Click(dialog.btnAdd)
+    End Sub
+
+    <Fact>
+    Public Sub FilesPickedInTheAddTreeAreArchived()
+        Dim zip As String = Path.Combine(work, "new.zip")
+        AddThroughTheDialog(zip)
+        Assert.Equal("\a.txt,\b.log,\docs\c.txt", Entries(zip))
+    End Sub
+
+    <Fact>
+    Public Sub AnArchiveMadeWithAPasswordOpensOnlyWithIt()
+        Dim zip As String = Path.Combine(work, "secret.zip")
+        AddThroughTheDialog(zip, "pw")
+        Assert.True(ArchiveModule.IsEncrypted(ArchiveModule.GetArchivedFile(New DiskFile(zip), "a.txt")))
+        Assert.Throws(Of Xceed.Zip.InvalidDecryptionPasswordException)(Sub() Xceed.Zip.QuickZip.Unzip(zip, Path.Combine(work, "bad"), "wrong", True, True, False))
+        Xceed.Zip.QuickZip.Unzip(zip, Path.Combine(work, "good"), "pw", True, True, False, "a.txt")
+        Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "good", "a.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub ExtractGoesToTheFolderPickedInItsTree()
+        Dim zip As String = MakeZip(work, "x.zip")
+        Dim destination As String = Path.Combine(work, "out")
+        Directory.CreateDirectory(destination)
+        ArchiverAttributes.ArchiveNameProperty = zip
+        Dim dialog As New ExtractForm(zip, New ArrayList, False)
+        dialog.Show()
+        Pump()
+        dialog.FolderTree.ExpandANode(destination)
+        Pump()
+        Assert.Equal(destination, dialog.cboPath.Text)
+        Click(dialog.bExtract)
+        Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
+        Assert.Equal("alpha", File.ReadAllText(Path.Combine(destination, "a.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub TheOverwriteAnswersDecideWhatIsReplaced()
+        Dim zip As String = MakeZip(work, "o.zip")
+        Dim destination As String = Path.Combine(work, "o")
+        Directory.CreateDirectory(Path.Combine(destination, "docs"))
+        File.WriteAllText(Path.Combine(destination, "a.txt"), "old a")
+        File.WriteAllText(Path.Combine(destination, "b.log"), "old b")
+        File.WriteAllText(Path.Combine(destination, "docs", "c.txt"), "old c")
+        Dim asked As New List(Of String)
+        Dim answers As New Queue(Of frmExtractQuestion.ResultEnum)({frmExtractQuestion.ResultEnum.No, frmExtractQuestion.ResultEnum.YesForAll})
+        For i As Integer = 1 To 2
+            OnOpen(Of frmExtractQuestion)(Sub(f)
+                                              asked.Add(Path.GetFileName(f.lblFile.Text))
+                                              Dim answer As frmExtractQuestion.ResultEnum = answers.Dequeue()
+                                              Click(If(answer = frmExtractQuestion.ResultEnum.No, f.btnNo, f.btnYesForAll))
+                                          End Sub)
+        Next
+        Dim extract As New ExtractWithProgressForm("Extracting", zip, destination)
+        extract.OpenZipFile()
+        extract.FillAllItems()
+        extract.Show()
+        extract.UnzipFiles()
+        Assert.Equal(2, asked.Count)
+        Assert.Equal("old a", File.ReadAllText(Path.Combine(destination, "a.txt")))
+        Assert.Equal("bravo", File.ReadAllText(Path.Combine(destination, "b.log")))
+        Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
+    End Sub
+
+    ''' <summary>Opens the zip in a main window and deletes through DeleteOptionsForm.</summary>
+    Private Function DeleteIn(ByVal zip As String, ByVal choose As Action(Of DeleteOptionsForm), ByVal ParamArray selected() As String) As frmMain
+        Dim main As frmMain = StartMain()
+        main.OpenArchive(zip)
+        For Each item As ListViewItem In main.lwFiles.Items
+            item.Selected = Array.IndexOf(selected, item.Text) >= 0
+        Next
+        OnOpen(Of DeleteOptionsForm)(Sub(f)
+                                         choose(f)
+                                         Click(f.btnOK)
+                                     End Sub)
+        main.menuDelete.PerformClick()
+        Pump()
+        Return main
+    End Function
+
+    <Fact>
+    Public Sub DeleteRemovesTheSelectionAllFilesOrTheFilteredTypes()
+        Dim zip As String = MakeZip(work, "d.zip")
+        Dim main As frmMain = DeleteIn(zip, Sub(f) Assert.True(f.rbSelected.Checked), "a.txt")
+        Assert.Equal("\b.log,\docs\c.txt", Entries(zip))
+        Assert.DoesNotContain(main.lwFiles.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "a.txt")
+        main.Dispose()
+
+        zip = MakeZip(work, "f.zip")
+        DeleteIn(zip, Sub(f)
+                          Assert.False(f.rbSelected.Enabled)
+                          f.rbFilter.Checked = True
+                          f.txtFilter.Text = "*.txt"
+                      End Sub).Dispose()
+        Assert.Equal("\b.log", Entries(zip))
+
+        DeleteIn(zip, Sub(f) Assert.True(f.rbAll.Checked)).Dispose()
+        Assert.Equal("", Entries(zip))
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationReachesTheListColumnsAndTheSettingsFile()
+        File.Delete(IniSettings.iniFilePath)
+        Dim main As frmMain = StartMain()
+        Assert.DoesNotContain(main.clnCrc, main.lwFiles.Columns.Cast(Of ColumnHeader)())
+        OnOpen(Of frmProperties)(Sub(f)
+                                     f.chkCrc.Checked = True
+                                     f.chkGrid.Checked = False
+                                     Click(f.btnOK)
+                                 End Sub)
+        main.menuConfiguration.PerformClick()
+        Pump()
+        Assert.Contains(main.clnCrc, main.lwFiles.Columns.Cast(Of ColumnHeader)())
+        Assert.False(main.lwFiles.GridLines)
+        Dim ini As New IniFile(IniSettings.iniFilePath, False)
+        Assert.Equal("True", ini.GetKeyValue("CRC", "Columns"))
+        Assert.Equal("False", ini.GetKeyValue("Grid", "General"))
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MakeExeWritesAProgramThatUnzipsTheArchive()
+        Dim zip As String = MakeZip(work, "s.zip")
+        Dim sfx As New SFXOptions(CType(ArchiveModule.OpenArchiveFile(zip), Xceed.Zip.ZipArchive))
+        Assert.Equal(Path.Combine(work, "s.exe"), sfx.txtExeFile.Text)
+        sfx.txtFolder.Text = "unzipped"
+        Click(sfx.btnOK)
+        Dim run As Process = Process.Start(New ProcessStartInfo("mono", Path.Combine(work, "s.exe")) With {.UseShellExecute = False, .WorkingDirectory = work})
+        run.WaitForExit()
+        Assert.Equal(0, run.ExitCode)
+        Assert.Equal("charlie", File.ReadAllText(Path.Combine(work, "unzipped", "docs", "c.txt")))
+    End Sub
+End Class
