@@ -66,7 +66,8 @@ Partial Public Class ArchiverWithProgressForm
             'We get the archive depending on its extension
             '-1 default 
             '0 for zip
-            If archiveAttributes.ArchiveType = -1 Or archiveAttributes.ArchiveType = 0 Then ' zip loaded
+            ' With -1 the type comes from the name, so only a .zip name loads a zip.
+            If (archiveAttributes.ArchiveType = -1 AndAlso ArchiveModule.GetArchiveType(archiveName) = ArchiveModule.ArchiveTypeEnum.Zip) Or archiveAttributes.ArchiveType = 0 Then ' zip loaded
                 zip = ArchiveModule.OpenArchiveFile(archiveName, archiveAttributes.ArchiveType)
                 Dim ZipArchive As ZipArchive = CType(zip, ZipArchive)
                 ZipArchive.TempFolder = New DiskFolder(tempFolder)

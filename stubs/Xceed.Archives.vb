@@ -225,6 +225,7 @@ Namespace Xceed.FileSystem
         End Sub
 
         Public Sub PutFolder(ByVal name As String)
+            If Kind = ArchiveKind.GZip Then Return
             Load()
             Dim e As ArchiveEntry = Add(name, True, Date.Now)
             e.Data = New Byte() {}
