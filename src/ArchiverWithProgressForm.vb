@@ -28,8 +28,8 @@ Partial Public Class ArchiverWithProgressForm
 
     Public Sub StartProcess(ByVal parentForm As Form)
 
-        ' ShowDialog blocks until the form closes.
-        Me.ShowDialog(parentForm)
+        ' Shown without blocking, so the work runs with its progress in view.
+        Me.Show(parentForm)
         Me.ArchivateOrUpdate()
     End Sub
 
@@ -265,6 +265,8 @@ Partial Public Class ArchiverWithProgressForm
                     RelativePath = RelativePath.Substring(j + 2)
 
                 End If
+                ' Files added to an open archive go below the folder it shows.
+                If CurFolder <> "" Then RelativePath = (CurFolder & "\" & RelativePath.TrimStart("\"c)).TrimEnd("\"c)
 
                 If IsDirectory(Name) Then
 

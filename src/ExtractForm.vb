@@ -99,7 +99,7 @@ Public Class ExtractForm
         Dim Filters() As String
         ' Masks are separated by single spaces, so "*.txt *.doc" gives two masks.
         Filters = FilterString.Split(New Char() {" "c})
-        If txtFilter.Text.IndexOf("*.*") > 0 Then
+        If txtFilter.Text.IndexOf("*.*") >= 0 Then
             frmExtract.FillAllItems()
         Else
             frmExtract.FillMask(Filters)

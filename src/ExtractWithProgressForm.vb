@@ -170,9 +170,9 @@ Public Class ExtractWithProgressForm : Inherits ProgressForm
                 Try
                     For Each item As Xceed.FileSystem.AbstractFile In contents
                         For i As Integer = 0 To Mask.Length - 1
-                            ' The match is case-sensitive and includes the dot: ".txt" matches
-                            ' "a.txt" but not "a.TXT".
-                            If System.IO.Path.GetExtension(item.FullName).Equals(Mask(i)) Then
+                            ' The mask's extension is matched, case-sensitive and with its dot:
+                            ' "*.txt" matches "a.txt" but not "a.TXT".
+                            If System.IO.Path.GetExtension(item.FullName).Equals(System.IO.Path.GetExtension(Mask(i))) Then
                                 ZipContentsList.Items.Add(New ZipContentsItem(item))
                             End If
                         Next

@@ -74,9 +74,11 @@ Public Class SelectFilesToAdd
             InitializeHashTable()
             frmProgrform = New ArchiverWithProgressForm("Archiving ", ZipAttributes, IIf(chkRelativePaths.Checked, ArchiverWithProgressForm.StorePathsEnum.Relative, ArchiverWithProgressForm.StorePathsEnum.None))
             frmProgrform.CurFolder = CurFolder
-            ' The progress form already holds ZipAttributes, so this dialog can be disposed first.
+            ' The progress form already holds ZipAttributes, so this dialog can be closed first.
             ' ArchivateOrUpdate then runs to completion before the progress form is disposed.
-            Me.Dispose()
+            ' Closing, not disposing, lets a modal dialog end under Mono while the progress
+            ' form pumps messages.
+            Me.Close()
             frmProgrform.Show()
             frmProgrform.ArchivateOrUpdate()
             frmProgrform.Dispose()

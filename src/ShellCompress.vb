@@ -44,9 +44,10 @@ Public Class ShellCompress
 
         frmProgrform = New ArchiverWithProgressForm("Archiving ", ZipAttributes, ArchiverWithProgressForm.StorePathsEnum.Relative)
 
-        ' The attributes are read from the controls before this Dispose; after it, only
-        ' ZipAttributes and the shared archive name carry the choices.
-        Me.Dispose()
+        ' The attributes are read from the controls before this Close; after it, only
+        ' ZipAttributes and the shared archive name carry the choices. Closing, not disposing,
+        ' lets the dialog end under Mono while the progress form pumps messages.
+        Me.Close()
         frmProgrform.Show()
         frmProgrform.ArchivateOrUpdate()
         ' The progress form is disposed as soon as ArchivateOrUpdate returns.

@@ -199,7 +199,12 @@ Partial Public Class frmMain
             ' before adding. Paths already in the history are not added again.
             If menuHistory.MenuItems.Count = 9 Then
                 menuHistory.MenuItems.RemoveAt(8)
-                history.Pop()
+                btnHistory.DropDownMenu.MenuItems.RemoveAt(8)
+                ' The oldest path, at the bottom of the stack, is the one dropped.
+                Dim newestFirst() As Object = history.ToArray()
+                Array.Resize(newestFirst, 8)
+                Array.Reverse(newestFirst)
+                history = New System.Collections.Stack(newestFirst)
             End If
 
             history.Push(GetPath(Archive.HostedFullName))

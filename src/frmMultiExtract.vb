@@ -230,7 +230,7 @@ Public Class frmMultiExtract
             ' Set the destination folder ..
             If ExtractData.ExtractToFileName Then ' Extract to filename/subfolder
                 ' In this mode, files go to the folder that contains the archive.
-                DestinationFolder = Path.GetDirectoryName(ArchiveName) & "\"
+                DestinationFolder = Path.Combine(Path.GetDirectoryName(ArchiveName), Path.GetFileNameWithoutExtension(ArchiveName)) & "\"
             Else ' Extract to ...
                 DestinationFolder = txtExtractDir.Text
             End If

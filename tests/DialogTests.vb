@@ -11,7 +11,7 @@ Public Class DialogTests
         dialog.Show()
         Pump()
         Assert.True(dialog.ExpTree1.ExpandANode(Path.Combine(work, "src")))
-        Pump()
+        Settle()
         Dim listed As New List(Of String)
         For Each item As ListViewItem In dialog.lv1.Items
             listed.Add(item.Text)

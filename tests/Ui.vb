@@ -32,6 +32,21 @@ Public Module Ui
                End Sub)
     End Sub
 
+    ''' <summary>Answers the next file dialog of the given kind with a file name, as if typed and accepted.</summary>
+    Public Sub OnFileDialog(ByVal dialog As FileDialog, ByVal fileName As String)
+        OnOpen(Function(f) f.GetType().Name = "DialogForm",
+               Sub(f)
+                   Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+                   CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), Control).Text = fileName
+                   Click(CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Control))
+               End Sub)
+    End Sub
+
+    ''' <summary>Calls a private member of the program, such as an event handler.</summary>
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
+    End Function
+
     ''' <summary>Lets the UI loop run the events that are waiting.</summary>
     Public Sub Pump()
         For i As Integer = 1 To 5
@@ -75,6 +90,14 @@ Public Module Ui
         names.Sort(StringComparer.Ordinal)
         Return String.Join(",", names)
     End Function
+
+    ''' <summary>Lets the UI loop run for a moment, so that work handed to it from other threads gets done.</summary>
+    Public Sub Settle()
+        For i As Integer = 1 To 10
+            Pump()
+            Threading.Thread.Sleep(20)
+        Next
+    End Sub
 
     ''' <summary>A main window as MainModule starts it, past the licence status dialog.</summary>
     Public Function StartMain() As Archiver.frmMain

@@ -1,0 +1,175 @@
+Imports Archiver
+
+''' <summary>The main window's jobs, run from its menus as a user runs them.</summary>
+Public Class JobsTests
+    Implements IDisposable
+    Private ReadOnly work As String = MakeFiles()
+    Private ReadOnly main As frmMain = StartMain()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        main.Dispose()
+    End Sub
+
+    Private Function Listed() As String
+        Return String.Join(",", main.lwFiles.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+    End Function
+
+    Private Sub Press(ByVal key As Keys, Optional ByVal focused As String = Nothing)
+        If focused IsNot Nothing Then main.lwFiles.FocusedItem = main.lwFiles.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = focused)
+        If focused IsNot Nothing Then main.lwFiles.FocusedItem.Selected = True
+        CallPrivate(main, "lwFiles_KeyDown", main.lwFiles, New KeyEventArgs(key))
+    End Sub
+
+    <Fact>
+    Public Sub NewTarAndGzArchivesAreMadeFromTheMenuAndShown()
+        For Each name As String In {"new.tar", "new.gz"}
+            OnFileDialog(main.SaveNewArchiveDialog, Path.Combine(work, name))
+            OnOpen(Of SelectFilesToAdd)(Sub(f)
+                                            f.ExpTree1.ExpandANode(Path.Combine(work, "src"))
+                                            Settle()
+                                            For Each item As ListViewItem In f.lv1.Items
+                                                item.Selected = item.Text <> "docs"
+                                            Next
+                                            Click(f.btnAdd)
+                                        End Sub)
+            main.menuNew.PerformClick()
+            Pump()
+            Assert.Equal("a.txt,b.log", Listed())
+        Next
+        Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "src", "a.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub AnOpenArchiveListsFoldersFirstAndIsWalkedWithEnterAndBackspace()
+        For Each name As String In {"w.zip", "w.tar"}
+            Dim attributes As New ArchiverAttributes
+            attributes.SetAttributes(6, 8, 0, Path.Combine(work, name), New ArrayList From {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs") & "\*.*"}, True, 0, False)
+            Call New ArchiverWithProgressForm("Archiving ", attributes).ArchivateOrUpdate()
+            main.OpenArchive(Path.Combine(work, name))
+            Assert.Equal("docs,a.txt", Listed())
+            Assert.Equal("Total 2 files", main.statSec.Text)
+            Press(Keys.Enter, "docs")
+            Assert.Equal("...,c.txt", Listed())
+            Assert.Equal("Total 1 files", main.statSec.Text)
+            Press(Keys.Back)
+            Assert.Equal("docs,a.txt", Listed())
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AFileOpenedFromTheArchiveIsExtractedToTheTempFolderFirst()
+        main.OpenArchive(MakeZip(work, "e.zip"))
+        File.Delete(Path.Combine(IniSettings.tempFolder, "b.log"))
+        Dim said As String = Nothing
+        OnMessage(Sub(m) said = m)
+        Press(Keys.Enter, "b.log")
+        Assert.Equal("bravo", File.ReadAllText(Path.Combine(IniSettings.tempFolder, "b.log")))
+        ' Mono hands no document to a desktop program, so the program reports it.
+        Assert.Equal("Unable to execute the file", said)
+    End Sub
+
+    <Fact>
+    Public Sub FilesAddedOrDroppedGoIntoTheFolderShown()
+        main.OpenArchive(MakeZip(work, "add.zip"))
+        Press(Keys.Enter, "docs")
+        Directory.CreateDirectory(Path.Combine(work, "more"))
+        File.WriteAllText(Path.Combine(work, "more", "d.txt"), "delta")
+        File.WriteAllText(Path.Combine(work, "more", "e.txt"), "echo")
+        OnOpen(Of SelectFilesToAdd)(Sub(f)
+                                        f.ExpTree1.ExpandANode(Path.Combine(work, "more"))
+                                        Settle()
+                                        f.lv1.Items(0).Selected = True
+                                        Click(f.btnAdd)
+                                    End Sub)
+        main.menuAdd.PerformClick()
+        Pump()
+        Assert.Equal("...,c.txt,d.txt", Listed())
+
+        OnMessage(result:=DialogResult.Yes)
+        Dim drop As New DataObject(DataFormats.FileDrop, New String() {Path.Combine(work, "more", "e.txt")})
+        CallPrivate(main, "frmMain_DragDrop", main, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal("\a.txt,\b.log,\docs\c.txt,\docs\d.txt,\docs\e.txt", Entries(Path.Combine(work, "add.zip")))
+    End Sub
+
+    <Fact>
+    Public Sub ExtractByFilterTakesOnlyThoseTypes()
+        Dim zip As String = MakeZip(work, "filter.zip")
+        main.OpenArchive(zip)
+        OnOpen(Of ExtractForm)(Sub(f)
+                                   f.cboPath.Text = Path.Combine(work, "txt")
+                                   f.rbByFilter.Checked = True
+                                   f.txtFilter.Text = "*.txt"
+                                   OnMessage(result:=DialogResult.Yes)
+                                   Click(f.bExtract)
+                               End Sub)
+        CallPrivate(main, "toolbar_ButtonClick", main.toolbar, New ToolBarButtonClickEventArgs(main.btnExtract))
+        Assert.Equal({"a.txt", "c.txt"}, Directory.GetFiles(Path.Combine(work, "txt"), "*", SearchOption.AllDirectories).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
+    End Sub
+
+    <Fact>
+    Public Sub SelectAllInvertAndDeselectLeaveTheUpRowOut()
+        main.OpenArchive(MakeZip(work, "sel.zip"))
+        Press(Keys.Enter, "docs")
+        main.menuSelectAll.PerformClick()
+        Assert.Equal(1, main.lwFiles.SelectedItems.Count)
+        main.MenuInvert.PerformClick()
+        Assert.Equal(0, main.lwFiles.SelectedItems.Count)
+        main.MenuInvert.PerformClick()
+        main.menuDeselect.PerformClick()
+        Assert.Equal(0, main.lwFiles.SelectedItems.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CommentAndPropertiesOfAZip()
+        Dim zip As String = MakeZip(work, "c.zip")
+        main.OpenArchive(zip)
+        OnOpen(Of CommentDialog)(Sub(f)
+                                     f.txtComment.Text = "made by a test"
+                                     Click(f.btnSave)
+                                 End Sub)
+        main.menuComment.PerformClick()
+        Pump()
+        Assert.Equal("made by a test" & vbLf, CType(ArchiveModule.OpenArchiveFile(zip), Xceed.Zip.ZipArchive).Comment)
+        Dim info As frmInfo = Nothing
+        OnOpen(Of frmInfo)(Sub(f)
+                               info = f
+                               Assert.Equal("c.zip", f.txtFileName.Text)
+                               Assert.Equal(New FileInfo(zip).Length & " bytes", f.txtCompressed.Text)
+                               f.Close()
+                           End Sub)
+        main.menuProperties.PerformClick()
+        Pump()
+        Assert.NotNull(info)
+    End Sub
+
+    <Fact>
+    Public Sub RenameAndDeleteTheOpenArchive()
+        main.OpenArchive(MakeZip(work, "old.zip"))
+        OnOpen(Of RenameDialog)(Sub(f)
+                                    f.txtName.Text = "renamed"
+                                    Click(f.btnOk)
+                                End Sub)
+        main.menuRename.PerformClick()
+        Pump()
+        Assert.True(File.Exists(Path.Combine(work, "renamed.zip")))
+        Assert.False(File.Exists(Path.Combine(work, "old.zip")))
+        Assert.Equal("docs,a.txt,b.log", Listed())
+        OnMessage()
+        OnMessage()
+        main.menuDelar.PerformClick()
+        Pump()
+        Assert.False(File.Exists(Path.Combine(work, "renamed.zip")))
+        Assert.False(main.menuClose.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub SortingByAColumnFromTheMenuAndTheHeader()
+        main.OpenArchive(MakeZip(work, "sort.zip"))
+        main.menuSortSize.PerformClick()
+        Assert.Equal("docs,a.txt,b.log", Listed())
+        main.menuSortName.PerformClick()
+        Assert.Equal("docs,b.log,a.txt", Listed())
+        CallPrivate(main, "lwFiles_ColumnClick1", main.lwFiles, New ColumnClickEventArgs(0))
+        Assert.Equal("a.txt,b.log,docs", Listed())
+    End Sub
+End Class
