@@ -172,4 +172,158 @@ Public Class JobsTests
         CallPrivate(main, "lwFiles_ColumnClick1", main.lwFiles, New ColumnClickEventArgs(0))
         Assert.Equal("a.txt,b.log,docs", Listed())
     End Sub
+
+    <Fact>
+    Public Sub HistoryKeepsTheNineNewestAndComesBackAfterARestart()
+        main.Dispose()
+        File.Delete(IniSettings.iniFilePath)
+        Dim first As frmMain = StartMain()
+        Dim zips As New List(Of String)
+        For i As Integer = 1 To 10
+            zips.Add(Path.Combine(work, "h" & i & ".zip"))
+            File.Copy(MakeZip(work, "h.zip"), zips(i - 1), True)
+            first.OpenArchive(zips(i - 1))
+        Next
+        Dim expected As String = String.Join(",", Enumerable.Range(2, 9).Reverse().Select(Function(i) Path.Combine(work, "h" & i & ".zip")))
+        Assert.Equal(expected, String.Join(",", first.menuHistory.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
+        Assert.Equal(expected, String.Join(",", first.btnHistory.DropDownMenu.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
+        first.menuExit.PerformClick()
+        Dim again As frmMain = StartMain()
+        Assert.Equal(expected, String.Join(",", again.menuHistory.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
+        again.menuHistory.MenuItems(8).PerformClick()
+        Assert.Equal(zips(1), ArchiverAttributes.ArchiveNameProperty)
+        again.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub FavouriteFoldersListTheirArchivesAndOpenTheChosenOne()
+        Dim favourite As String = Path.Combine(work, "fav")
+        Directory.CreateDirectory(favourite)
+        File.Copy(MakeZip(work, "f.zip"), Path.Combine(favourite, "f.zip"))
+        Dim registry As New Registers
+        registry.WriteFavorite(favourite)
+        Try
+            MainModule.mainForm = main
+            OnOpen(Of frmFavourites)(Sub(f)
+                                         Assert.Equal({"f.zip"}, f.lvFavorites.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                                         f.lvFavorites.Items(0).Selected = True
+                                         Click(f.btnOpen)
+                                     End Sub)
+            main.menuFavourites.PerformClick()
+            Pump()
+            Assert.Equal("docs,a.txt,b.log", Listed())
+        Finally
+            registry.DeleteFavorite(favourite)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MultiExtractPutsEachArchiveIntoItsOwnFolder()
+        Dim multi As New frmMultiExtract
+        multi.Show()
+        multi.AddArchives(New String() {MakeZip(work, "one.zip"), MakeZip(work, "two.zip")})
+        multi.ExtractFileNameCheck.Checked = True
+        Click(multi.ExtractBtn)
+        Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "one", "a.txt")))
+        Assert.Equal("charlie", File.ReadAllText(Path.Combine(work, "two", "docs", "c.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub AJobIsCreatedSavedScheduledEditedAndRunByItsRules()
+        Dim jobFile As String = Path.Combine(work, "nightly.ezj")
+        OnFileDialog(main.dlgSaveJob, jobFile)
+        OnOpen(Of frmJob)(Sub(f)
+                              f.lstFiles.Items.Add(Path.Combine(work, "src") & "\*.*")
+                              f.cboJobType.SelectedIndex = 1
+                              f.txtStep3Folder.Text = Path.Combine(work, "out") & "\"
+                              f.txtStep3ArchiveFileName.Text = "nightly.zip"
+                              f.cboStep3FolderInfo.SelectedIndex = 1
+                              f.JobData.ScheduleType = 1
+                              f.JobData.Scheduled = True
+                              Click(f.btnFinish)
+                          End Sub)
+        main.mnuCreate.PerformClick()
+        Pump()
+        Dim job As frmMain.JobDataStruct = frmMain.JobDataStruct.Open(jobFile)
+        Assert.True(job.AddNewer)
+        Assert.True(job.NextStartTime > Date.Now)
+        Assert.Contains(jobFile, File.ReadAllLines(Path.Combine(Application.StartupPath, "schedule.dat")))
+
+        OnFileDialog(main.dlgOpenJob, jobFile)
+        OnOpen(Of frmJob)(Sub(f)
+                              Assert.True(f.EditJob)
+                              f.txtStep3ArchiveFileName.Text = "edited.zip"
+                              Click(f.btnFinish)
+                          End Sub)
+        main.mnuEdit.PerformClick()
+        Pump()
+        job = frmMain.JobDataStruct.Open(jobFile)
+        Assert.Equal("edited.zip", job.ArchiveName)
+
+        job.FiltersExclude = {"*.log"}
+        Dim archive As String = main.RunJob(job)
+        Assert.Equal("\a.txt,\docs\c.txt", Entries(archive))
+        ' Only files newer than their entries are added again.
+        File.WriteAllText(Path.Combine(work, "src", "a.txt"), "newer")
+        File.SetLastWriteTime(Path.Combine(work, "src", "a.txt"), Date.Now.AddMinutes(1))
+        File.SetLastWriteTime(Path.Combine(work, "src", "docs", "c.txt"), Date.Now.AddDays(-1))
+        Dim before As Date = ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), "docs\c.txt").LastWriteDateTime
+        main.RunJob(job)
+        Xceed.Zip.QuickZip.Unzip(archive, Path.Combine(work, "check"), "", True, True, True)
+        Assert.Equal("newer", File.ReadAllText(Path.Combine(work, "check", "a.txt")))
+        Assert.Equal(before, ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), "docs\c.txt").LastWriteDateTime)
+    End Sub
+
+    <Fact>
+    Public Sub AScheduledJobRunsWhenItsTimeComes()
+        Dim job As New frmMain.JobDataStruct(Path.Combine(work, "soon.ezj"))
+        job.Files = {Path.Combine(work, "src", "a.txt")}
+        job.ArchiveFolder = Path.Combine(work, "scheduled") & "\"
+        job.Save()
+        job.NextStartTime = Date.Now.AddSeconds(1)
+        Dim scheduled As ArrayList = CType(main.GetType().GetField("scheduleJobs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), ArrayList)
+        scheduled.Add(job)
+        CallPrivate(main, "timerSchedule_Tick", main.timerSchedule, EventArgs.Empty)
+        Assert.Equal("\a.txt", Entries(Path.Combine(work, "scheduled", "soon.zip")))
+    End Sub
+
+    <Fact>
+    Public Sub TheTrayIconBringsTheHiddenWindowBackAndItsExitQuits()
+        ' Xvfb has no window manager to minimise the window, so it starts as minimising leaves it.
+        main.ShowTray = True
+        main.trayMain.Visible = True
+        main.Hide()
+        CallPrivate(main, "trayMain_MouseDown", main.trayMain, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.True(main.Visible)
+        Assert.False(main.trayMain.Visible)
+        main.mnuTrayExit.PerformClick()
+        Assert.True(main.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub ShellCompressArchivesTheFilesItIsStartedWith()
+        Dim zip As String = Path.Combine(work, "shell.zip")
+        Dim dialog As New ShellCompress(New ArrayList From {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs")})
+        dialog.Show()
+        Pump()
+        dialog.txtFileName.Text = zip
+        Click(dialog.btnAdd)
+        Assert.Equal("\a.txt,\docs\c.txt", Entries(zip))
+    End Sub
+
+    <Fact>
+    Public Sub AboutOpensAndExitSavesTheHistory()
+        Dim about As Boolean = False
+        OnOpen(Of frmAbout)(Sub(f)
+                                about = True
+                                f.Close()
+                            End Sub)
+        main.MenuItemAbout.PerformClick()
+        Pump()
+        Assert.True(about)
+        Dim zip As String = MakeZip(work, "last.zip")
+        main.OpenArchive(zip)
+        main.menuExit.PerformClick()
+        Assert.Equal(zip, New IniFile(IniSettings.iniFilePath, False).GetKeyValue("0", "History"))
+    End Sub
 End Class

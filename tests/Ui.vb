@@ -91,11 +91,12 @@ Public Module Ui
         Return String.Join(",", names)
     End Function
 
-    ''' <summary>Lets the UI loop run for a moment, so that work handed to it from other threads gets done.</summary>
+    ''' <summary>Lets the UI loop run until SelectFilesToAdd's icon pass, handed to it from another thread, is done.</summary>
     Public Sub Settle()
-        For i As Integer = 1 To 10
+        Dim iconsDone As Threading.ManualResetEvent = CType(GetType(Archiver.SelectFilesToAdd).GetField("Event1", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Threading.ManualResetEvent)
+        For i As Integer = 1 To 500
             Pump()
-            Threading.Thread.Sleep(20)
+            If iconsDone.WaitOne(10) Then Exit For
         Next
     End Sub
 
