@@ -31,64 +31,72 @@ Public Class DialogTests
 
     <Fact>
     Public Sub FilesPickedInTheAddTreeAreArchived()
-        Dim zip As String = Path.Combine(work, "new.zip")
-        AddThroughTheDialog(zip)
-        Assert.Equal("\a.txt,\b.log,\docs\c.txt", Entries(zip))
+        Run(Sub()
+            Dim zip As String = Path.Combine(work, "new.zip")
+            AddThroughTheDialog(zip)
+            Assert.Equal("\a.txt,\b.log,\docs\c.txt", Entries(zip))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub AnArchiveMadeWithAPasswordOpensOnlyWithIt()
-        Dim zip As String = Path.Combine(work, "secret.zip")
-        AddThroughTheDialog(zip, "pw")
-        Assert.True(ArchiveModule.IsEncrypted(ArchiveModule.GetArchivedFile(New DiskFile(zip), "a.txt")))
-        Assert.Throws(Of Xceed.Zip.InvalidDecryptionPasswordException)(Sub() Xceed.Zip.QuickZip.Unzip(zip, Path.Combine(work, "bad"), "wrong", True, True, False))
-        Xceed.Zip.QuickZip.Unzip(zip, Path.Combine(work, "good"), "pw", True, True, False, "a.txt")
-        Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "good", "a.txt")))
+        Run(Sub()
+            Dim zip As String = Path.Combine(work, "secret.zip")
+            AddThroughTheDialog(zip, "pw")
+            Assert.True(ArchiveModule.IsEncrypted(ArchiveModule.GetArchivedFile(New DiskFile(zip), "a.txt")))
+            Assert.Throws(Of Xceed.Zip.InvalidDecryptionPasswordException)(Sub() Xceed.Zip.QuickZip.Unzip(zip, Path.Combine(work, "bad"), "wrong", True, True, False))
+            Xceed.Zip.QuickZip.Unzip(zip, Path.Combine(work, "good"), "pw", True, True, False, "a.txt")
+            Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "good", "a.txt")))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub ExtractGoesToTheFolderPickedInItsTree()
-        Dim zip As String = MakeZip(work, "x.zip")
-        Dim destination As String = Path.Combine(work, "out")
-        Directory.CreateDirectory(destination)
-        ArchiverAttributes.ArchiveNameProperty = zip
-        Dim dialog As New ExtractForm(zip, New ArrayList, False)
-        dialog.Show()
-        Pump()
-        dialog.FolderTree.ExpandANode(destination)
-        Pump()
-        Assert.Equal(destination, dialog.cboPath.Text)
-        Click(dialog.bExtract)
-        Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
-        Assert.Equal("alpha", File.ReadAllText(Path.Combine(destination, "a.txt")))
+        Run(Sub()
+            Dim zip As String = MakeZip(work, "x.zip")
+            Dim destination As String = Path.Combine(work, "out")
+            Directory.CreateDirectory(destination)
+            ArchiverAttributes.ArchiveNameProperty = zip
+            Dim dialog As New ExtractForm(zip, New ArrayList, False)
+            dialog.Show()
+            Pump()
+            dialog.FolderTree.ExpandANode(destination)
+            Pump()
+            Assert.Equal(destination, dialog.cboPath.Text)
+            Click(dialog.bExtract)
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
+            Assert.Equal("alpha", File.ReadAllText(Path.Combine(destination, "a.txt")))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub TheOverwriteAnswersDecideWhatIsReplaced()
-        Dim zip As String = MakeZip(work, "o.zip")
-        Dim destination As String = Path.Combine(work, "o")
-        Directory.CreateDirectory(Path.Combine(destination, "docs"))
-        File.WriteAllText(Path.Combine(destination, "a.txt"), "old a")
-        File.WriteAllText(Path.Combine(destination, "b.log"), "old b")
-        File.WriteAllText(Path.Combine(destination, "docs", "c.txt"), "old c")
-        Dim asked As New List(Of String)
-        Dim answers As New Queue(Of frmExtractQuestion.ResultEnum)({frmExtractQuestion.ResultEnum.No, frmExtractQuestion.ResultEnum.YesForAll})
-        For i As Integer = 1 To 2
-            OnOpen(Of frmExtractQuestion)(Sub(f)
-                                              asked.Add(Path.GetFileName(f.lblFile.Text))
-                                              Dim answer As frmExtractQuestion.ResultEnum = answers.Dequeue()
-                                              Click(If(answer = frmExtractQuestion.ResultEnum.No, f.btnNo, f.btnYesForAll))
-                                          End Sub)
-        Next
-        Dim extract As New ExtractWithProgressForm("Extracting", zip, destination)
-        extract.OpenZipFile()
-        extract.FillAllItems()
-        extract.Show()
-        extract.UnzipFiles()
-        Assert.Equal(2, asked.Count)
-        Assert.Equal("old a", File.ReadAllText(Path.Combine(destination, "a.txt")))
-        Assert.Equal("bravo", File.ReadAllText(Path.Combine(destination, "b.log")))
-        Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
+        Run(Sub()
+            Dim zip As String = MakeZip(work, "o.zip")
+            Dim destination As String = Path.Combine(work, "o")
+            Directory.CreateDirectory(Path.Combine(destination, "docs"))
+            File.WriteAllText(Path.Combine(destination, "a.txt"), "old a")
+            File.WriteAllText(Path.Combine(destination, "b.log"), "old b")
+            File.WriteAllText(Path.Combine(destination, "docs", "c.txt"), "old c")
+            Dim asked As New List(Of String)
+            Dim answers As New Queue(Of frmExtractQuestion.ResultEnum)({frmExtractQuestion.ResultEnum.No, frmExtractQuestion.ResultEnum.YesForAll})
+            For i As Integer = 1 To 2
+                OnOpen(Of frmExtractQuestion)(Sub(f)
+                                                  asked.Add(Path.GetFileName(f.lblFile.Text))
+                                                  Dim answer As frmExtractQuestion.ResultEnum = answers.Dequeue()
+                                                  Click(If(answer = frmExtractQuestion.ResultEnum.No, f.btnNo, f.btnYesForAll))
+                                              End Sub)
+            Next
+            Dim extract As New ExtractWithProgressForm("Extracting", zip, destination)
+            extract.OpenZipFile()
+            extract.FillAllItems()
+            extract.Show()
+            extract.UnzipFiles()
+            Assert.Equal(2, asked.Count)
+            Assert.Equal("old a", File.ReadAllText(Path.Combine(destination, "a.txt")))
+            Assert.Equal("bravo", File.ReadAllText(Path.Combine(destination, "b.log")))
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
+            End Sub)
     End Sub
 
     ''' <summary>Opens the zip in a main window and deletes through DeleteOptionsForm.</summary>
@@ -109,54 +117,60 @@ Public Class DialogTests
 
     <Fact>
     Public Sub DeleteRemovesTheSelectionAllFilesOrTheFilteredTypes()
-        Dim zip As String = MakeZip(work, "d.zip")
-        Dim main As frmMain = DeleteIn(zip, Sub(f) Assert.True(f.rbSelected.Checked), "a.txt")
-        Assert.Equal("\b.log,\docs\c.txt", Entries(zip))
-        Assert.DoesNotContain(main.lwFiles.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "a.txt")
-        main.Dispose()
+        Run(Sub()
+            Dim zip As String = MakeZip(work, "d.zip")
+            Dim main As frmMain = DeleteIn(zip, Sub(f) Assert.True(f.rbSelected.Checked), "a.txt")
+            Assert.Equal("\b.log,\docs\c.txt", Entries(zip))
+            Assert.DoesNotContain(main.lwFiles.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "a.txt")
+            main.Dispose()
 
-        zip = MakeZip(work, "f.zip")
-        DeleteIn(zip, Sub(f)
-                          Assert.False(f.rbSelected.Enabled)
-                          f.rbFilter.Checked = True
-                          f.txtFilter.Text = "*.txt"
-                      End Sub).Dispose()
-        Assert.Equal("\b.log", Entries(zip))
+            zip = MakeZip(work, "f.zip")
+            DeleteIn(zip, Sub(f)
+                              Assert.False(f.rbSelected.Enabled)
+                              f.rbFilter.Checked = True
+                              f.txtFilter.Text = "*.txt"
+                          End Sub).Dispose()
+            Assert.Equal("\b.log", Entries(zip))
 
-        DeleteIn(zip, Sub(f) Assert.True(f.rbAll.Checked)).Dispose()
-        Assert.Equal("", Entries(zip))
+            DeleteIn(zip, Sub(f) Assert.True(f.rbAll.Checked)).Dispose()
+            Assert.Equal("", Entries(zip))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub ConfigurationReachesTheListColumnsAndTheSettingsFile()
-        File.Delete(IniSettings.iniFilePath)
-        Dim main As frmMain = StartMain()
-        Assert.DoesNotContain(main.clnCrc, main.lwFiles.Columns.Cast(Of ColumnHeader)())
-        OnOpen(Of frmProperties)(Sub(f)
-                                     f.chkCrc.Checked = True
-                                     f.chkGrid.Checked = False
-                                     Click(f.btnOK)
-                                 End Sub)
-        main.menuConfiguration.PerformClick()
-        Pump()
-        Assert.Contains(main.clnCrc, main.lwFiles.Columns.Cast(Of ColumnHeader)())
-        Assert.False(main.lwFiles.GridLines)
-        Dim ini As New IniFile(IniSettings.iniFilePath, False)
-        Assert.Equal("True", ini.GetKeyValue("CRC", "Columns"))
-        Assert.Equal("False", ini.GetKeyValue("Grid", "General"))
-        main.Dispose()
+        Run(Sub()
+            File.Delete(IniSettings.iniFilePath)
+            Dim main As frmMain = StartMain()
+            Assert.DoesNotContain(main.clnCrc, main.lwFiles.Columns.Cast(Of ColumnHeader)())
+            OnOpen(Of frmProperties)(Sub(f)
+                                         f.chkCrc.Checked = True
+                                         f.chkGrid.Checked = False
+                                         Click(f.btnOK)
+                                     End Sub)
+            main.menuConfiguration.PerformClick()
+            Pump()
+            Assert.Contains(main.clnCrc, main.lwFiles.Columns.Cast(Of ColumnHeader)())
+            Assert.False(main.lwFiles.GridLines)
+            Dim ini As New IniFile(IniSettings.iniFilePath, False)
+            Assert.Equal("True", ini.GetKeyValue("CRC", "Columns"))
+            Assert.Equal("False", ini.GetKeyValue("Grid", "General"))
+            main.Dispose()
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub MakeExeWritesAProgramThatUnzipsTheArchive()
-        Dim zip As String = MakeZip(work, "s.zip")
-        Dim sfx As New SFXOptions(CType(ArchiveModule.OpenArchiveFile(zip), Xceed.Zip.ZipArchive))
-        Assert.Equal(Path.Combine(work, "s.exe"), sfx.txtExeFile.Text)
-        sfx.txtFolder.Text = "unzipped"
-        Click(sfx.btnOK)
-        Dim run As Process = Process.Start(New ProcessStartInfo("mono", Path.Combine(work, "s.exe")) With {.UseShellExecute = False, .WorkingDirectory = work})
-        run.WaitForExit()
-        Assert.Equal(0, run.ExitCode)
-        Assert.Equal("charlie", File.ReadAllText(Path.Combine(work, "unzipped", "docs", "c.txt")))
+        Run(Sub()
+            Dim zip As String = MakeZip(work, "s.zip")
+            Dim sfx As New SFXOptions(CType(ArchiveModule.OpenArchiveFile(zip), Xceed.Zip.ZipArchive))
+            Assert.Equal(Path.Combine(work, "s.exe"), sfx.txtExeFile.Text)
+            sfx.txtFolder.Text = "unzipped"
+            Click(sfx.btnOK)
+            Dim run As Process = Process.Start(New ProcessStartInfo("mono", Path.Combine(work, "s.exe")) With {.UseShellExecute = False, .WorkingDirectory = work})
+            run.WaitForExit()
+            Assert.Equal(0, run.ExitCode)
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(work, "unzipped", "docs", "c.txt")))
+            End Sub)
     End Sub
 End Class

@@ -37,49 +37,53 @@ Public Class FtpTests
 
     <Fact>
     Public Sub AJobBuildsItsArchiveAndUploadsIt()
-        Dim job As New frmMain.JobDataStruct(Path.Combine(work, "upload.ezj"))
-        job.Files = {Path.Combine(work, "src") & "\*.*"}
-        job.ArchiveFolder = Path.Combine(work, "out") & "\"
-        job.ArchiveName = "job.zip"
-        job.FTP = True
-        job.FTPServer = "127.0.0.1"
-        job.FTPDefPort = False
-        job.FTPPort = port
-        job.FTPUserID = "tester"
-        job.FTPPassword = "secret"
-        job.FTPUploadFolder = "up"
-        job.FTPCreateUploadFolder = True
-        job.FTPDeleteFile = True
-        Dim main As frmMain = StartMain()
-        Dim archive As String = main.RunJob(job)
-        Assert.False(File.Exists(archive))
-        Assert.Equal("\a.txt,\b.log,\c.txt", Entries(Path.Combine(served, "up", "job.zip")))
+        Run(Sub()
+            Dim job As New frmMain.JobDataStruct(Path.Combine(work, "upload.ezj"))
+            job.Files = {Path.Combine(work, "src") & "\*.*"}
+            job.ArchiveFolder = Path.Combine(work, "out") & "\"
+            job.ArchiveName = "job.zip"
+            job.FTP = True
+            job.FTPServer = "127.0.0.1"
+            job.FTPDefPort = False
+            job.FTPPort = port
+            job.FTPUserID = "tester"
+            job.FTPPassword = "secret"
+            job.FTPUploadFolder = "up"
+            job.FTPCreateUploadFolder = True
+            job.FTPDeleteFile = True
+            Dim main As frmMain = StartMain()
+            Dim archive As String = main.RunJob(job)
+            Assert.False(File.Exists(archive))
+            Assert.Equal("\a.txt,\b.log,\c.txt", Entries(Path.Combine(served, "up", "job.zip")))
 
-        job.FTPPassword = "wrong"
-        Dim said As String = Nothing
-        OnMessage(Sub(m) said = m)
-        main.RunJob(job)
-        Assert.Equal("An error was encountered while transfering the files to the Ftp Server", said)
-        main.Dispose()
+            job.FTPPassword = "wrong"
+            Dim said As String = Nothing
+            OnMessage(Sub(m) said = m)
+            main.RunJob(job)
+            Assert.Equal("An error was encountered while transfering the files to the Ftp Server", said)
+            main.Dispose()
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub TestingTheConnectionTellsARightLoginFromAWrongOne()
-        Dim options As New frmJobFTP
-        options.JobData = New frmMain.JobDataStruct(Path.Combine(work, "test.ezj"))
-        options.Show()
-        options.txtFTPServer.Text = "127.0.0.1"
-        options.chkUpload.Checked = True
-        options.chkDefPort.Checked = False
-        options.nudPort.Value = port
-        options.txtUserID.Text = "tester"
-        Dim said As New List(Of String)
-        For Each password As String In {"secret", "wrong"}
-            options.txtPassword.Text = password
-            OnMessage(AddressOf said.Add)
-            Click(options.btnTest)
-        Next
-        Assert.Equal({"Connected successfully", "Connection failed - incorrect login"}, said)
-        options.Dispose()
+        Run(Sub()
+            Dim options As New frmJobFTP
+            options.JobData = New frmMain.JobDataStruct(Path.Combine(work, "test.ezj"))
+            options.Show()
+            options.txtFTPServer.Text = "127.0.0.1"
+            options.chkUpload.Checked = True
+            options.chkDefPort.Checked = False
+            options.nudPort.Value = port
+            options.txtUserID.Text = "tester"
+            Dim said As New List(Of String)
+            For Each password As String In {"secret", "wrong"}
+                options.txtPassword.Text = password
+                OnMessage(AddressOf said.Add)
+                Click(options.btnTest)
+            Next
+            Assert.Equal({"Connected successfully", "Connection failed - incorrect login"}, said)
+            options.Dispose()
+            End Sub)
     End Sub
 End Class

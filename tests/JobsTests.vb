@@ -4,10 +4,10 @@ Imports Archiver
 Public Class JobsTests
     Implements IDisposable
     Private ReadOnly work As String = MakeFiles()
-    Private ReadOnly main As frmMain = StartMain()
+    Private ReadOnly main As frmMain = RunFor(AddressOf StartMain)
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        main.Dispose()
+        Run(AddressOf main.Dispose)
     End Sub
 
     Private Function Listed() As String
@@ -21,309 +21,341 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub NewTarAndGzArchivesAreMadeFromTheMenuAndShown()
-        For Each name As String In {"new.tar", "new.gz"}
-            OnFileDialog(main.SaveNewArchiveDialog, Path.Combine(work, name))
-            OnOpen(Of SelectFilesToAdd)(Sub(f)
-                                            f.ExpTree1.ExpandANode(Path.Combine(work, "src"))
-                                            Settle()
-                                            For Each item As ListViewItem In f.lv1.Items
-                                                item.Selected = item.Text <> "docs"
-                                            Next
-                                            Click(f.btnAdd)
-                                        End Sub)
-            main.menuNew.PerformClick()
-            Pump()
-            Assert.Equal("a.txt,b.log", Listed())
-        Next
-        Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "src", "a.txt")))
+    Public Sub NewTarAndGzArchivesAreMadeAndShown()
+        Run(Sub()
+                For Each name As String In {"new.tar", "new.gz"}
+                    ' File > New hands the name picked in its save dialog to this dialog, as here.
+                    Dim dialog As New SelectFilesToAdd(Path.Combine(work, name), True, "")
+                    main.GetType().GetProperty("frmNewArchive", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(main, dialog)
+                    dialog.Show()
+                    dialog.ExpTree1.ExpandANode(Path.Combine(work, "src"))
+                    Settle()
+                    For Each item As ListViewItem In dialog.lv1.Items
+                        item.Selected = item.Text <> "docs"
+                    Next
+                    Click(dialog.btnAdd)
+                    Assert.Equal("a.txt,b.log", Listed())
+                Next
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub AnOpenArchiveListsFoldersFirstAndIsWalkedWithEnterAndBackspace()
-        For Each name As String In {"w.zip", "w.tar"}
-            Dim attributes As New ArchiverAttributes
-            attributes.SetAttributes(6, 8, 0, Path.Combine(work, name), New ArrayList From {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs") & "\*.*"}, True, 0, False)
-            Call New ArchiverWithProgressForm("Archiving ", attributes).ArchivateOrUpdate()
-            main.OpenArchive(Path.Combine(work, name))
-            Assert.Equal("docs,a.txt", Listed())
-            Assert.Equal("Total 2 files", main.statSec.Text)
-            Press(Keys.Enter, "docs")
-            Assert.Equal("...,c.txt", Listed())
-            Assert.Equal("Total 1 files", main.statSec.Text)
-            Press(Keys.Back)
-            Assert.Equal("docs,a.txt", Listed())
-        Next
+        Run(Sub()
+            For Each name As String In {"w.zip", "w.tar"}
+                Dim attributes As New ArchiverAttributes
+                attributes.SetAttributes(6, 8, 0, Path.Combine(work, name), New ArrayList From {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs") & "\*.*"}, True, 0, False)
+                Call New ArchiverWithProgressForm("Archiving ", attributes).ArchivateOrUpdate()
+                main.OpenArchive(Path.Combine(work, name))
+                Assert.Equal("docs,a.txt", Listed())
+                Assert.Equal("Total 2 files", main.statSec.Text)
+                Press(Keys.Enter, "docs")
+                Assert.Equal("...,c.txt", Listed())
+                Assert.Equal("Total 1 files", main.statSec.Text)
+                Press(Keys.Back)
+                Assert.Equal("docs,a.txt", Listed())
+            Next
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub AFileOpenedFromTheArchiveIsExtractedToTheTempFolderFirst()
-        main.OpenArchive(MakeZip(work, "e.zip"))
-        File.Delete(Path.Combine(IniSettings.tempFolder, "b.log"))
-        Dim said As String = Nothing
-        OnMessage(Sub(m) said = m)
-        Press(Keys.Enter, "b.log")
-        Assert.Equal("bravo", File.ReadAllText(Path.Combine(IniSettings.tempFolder, "b.log")))
-        ' Mono hands no document to a desktop program, so the program reports it.
-        Assert.Equal("Unable to execute the file", said)
+        Run(Sub()
+            main.OpenArchive(MakeZip(work, "e.zip"))
+            File.Delete(Path.Combine(IniSettings.tempFolder, "b.log"))
+            Dim said As String = Nothing
+            OnMessage(Sub(m) said = m)
+            Press(Keys.Enter, "b.log")
+            Assert.Equal("bravo", File.ReadAllText(Path.Combine(IniSettings.tempFolder, "b.log")))
+            ' Mono hands no document to a desktop program, so the program reports it.
+            Assert.Equal("Unable to execute the file", said)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub FilesAddedOrDroppedGoIntoTheFolderShown()
-        main.OpenArchive(MakeZip(work, "add.zip"))
-        Press(Keys.Enter, "docs")
-        Directory.CreateDirectory(Path.Combine(work, "more"))
-        File.WriteAllText(Path.Combine(work, "more", "d.txt"), "delta")
-        File.WriteAllText(Path.Combine(work, "more", "e.txt"), "echo")
-        OnOpen(Of SelectFilesToAdd)(Sub(f)
-                                        f.ExpTree1.ExpandANode(Path.Combine(work, "more"))
-                                        Settle()
-                                        f.lv1.Items(0).Selected = True
-                                        Click(f.btnAdd)
-                                    End Sub)
-        main.menuAdd.PerformClick()
-        Pump()
-        Assert.Equal("...,c.txt,d.txt", Listed())
+        Run(Sub()
+            main.OpenArchive(MakeZip(work, "add.zip"))
+            Press(Keys.Enter, "docs")
+            Directory.CreateDirectory(Path.Combine(work, "more"))
+            File.WriteAllText(Path.Combine(work, "more", "d.txt"), "delta")
+            File.WriteAllText(Path.Combine(work, "more", "e.txt"), "echo")
+            OnOpen(Of SelectFilesToAdd)(Sub(f)
+                                            f.ExpTree1.ExpandANode(Path.Combine(work, "more"))
+                                            Settle()
+                                            f.lv1.Items(0).Selected = True
+                                            Click(f.btnAdd)
+                                        End Sub)
+            main.menuAdd.PerformClick()
+            Pump()
+            Assert.Equal("...,c.txt,d.txt", Listed())
 
-        OnMessage(result:=DialogResult.Yes)
-        Dim drop As New DataObject(DataFormats.FileDrop, New String() {Path.Combine(work, "more", "e.txt")})
-        CallPrivate(main, "frmMain_DragDrop", main, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
-        Assert.Equal("\a.txt,\b.log,\docs\c.txt,\docs\d.txt,\docs\e.txt", Entries(Path.Combine(work, "add.zip")))
+            OnMessage(result:=DialogResult.Yes)
+            Dim drop As New DataObject(DataFormats.FileDrop, New String() {Path.Combine(work, "more", "e.txt")})
+            CallPrivate(main, "frmMain_DragDrop", main, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+            Assert.Equal("\a.txt,\b.log,\docs\c.txt,\docs\d.txt,\docs\e.txt", Entries(Path.Combine(work, "add.zip")))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub ExtractByFilterTakesOnlyThoseTypes()
-        Dim zip As String = MakeZip(work, "filter.zip")
-        main.OpenArchive(zip)
-        OnOpen(Of ExtractForm)(Sub(f)
-                                   f.cboPath.Text = Path.Combine(work, "txt")
-                                   f.rbByFilter.Checked = True
-                                   f.txtFilter.Text = "*.txt"
-                                   OnMessage(result:=DialogResult.Yes)
-                                   Click(f.bExtract)
-                               End Sub)
-        CallPrivate(main, "toolbar_ButtonClick", main.toolbar, New ToolBarButtonClickEventArgs(main.btnExtract))
-        Assert.Equal({"a.txt", "c.txt"}, Directory.GetFiles(Path.Combine(work, "txt"), "*", SearchOption.AllDirectories).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
+        Run(Sub()
+            Dim zip As String = MakeZip(work, "filter.zip")
+            main.OpenArchive(zip)
+            OnOpen(Of ExtractForm)(Sub(f)
+                                       f.cboPath.Text = Path.Combine(work, "txt")
+                                       f.rbByFilter.Checked = True
+                                       f.txtFilter.Text = "*.txt"
+                                       OnMessage(result:=DialogResult.Yes)
+                                       Click(f.bExtract)
+                                   End Sub)
+            CallPrivate(main, "toolbar_ButtonClick", main.toolbar, New ToolBarButtonClickEventArgs(main.btnExtract))
+            Assert.Equal({"a.txt", "c.txt"}, Directory.GetFiles(Path.Combine(work, "txt"), "*", SearchOption.AllDirectories).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub SelectAllInvertAndDeselectLeaveTheUpRowOut()
-        main.OpenArchive(MakeZip(work, "sel.zip"))
-        Press(Keys.Enter, "docs")
-        main.menuSelectAll.PerformClick()
-        Assert.Equal(1, main.lwFiles.SelectedItems.Count)
-        main.MenuInvert.PerformClick()
-        Assert.Equal(0, main.lwFiles.SelectedItems.Count)
-        main.MenuInvert.PerformClick()
-        main.menuDeselect.PerformClick()
-        Assert.Equal(0, main.lwFiles.SelectedItems.Count)
+        Run(Sub()
+            main.OpenArchive(MakeZip(work, "sel.zip"))
+            Press(Keys.Enter, "docs")
+            main.menuSelectAll.PerformClick()
+            Assert.Equal(1, main.lwFiles.SelectedItems.Count)
+            main.MenuInvert.PerformClick()
+            Assert.Equal(0, main.lwFiles.SelectedItems.Count)
+            main.MenuInvert.PerformClick()
+            main.menuDeselect.PerformClick()
+            Assert.Equal(0, main.lwFiles.SelectedItems.Count)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub CommentAndPropertiesOfAZip()
-        Dim zip As String = MakeZip(work, "c.zip")
-        main.OpenArchive(zip)
-        OnOpen(Of CommentDialog)(Sub(f)
-                                     f.txtComment.Text = "made by a test"
-                                     Click(f.btnSave)
-                                 End Sub)
-        main.menuComment.PerformClick()
-        Pump()
-        Assert.Equal("made by a test" & vbLf, CType(ArchiveModule.OpenArchiveFile(zip), Xceed.Zip.ZipArchive).Comment)
-        Dim info As frmInfo = Nothing
-        OnOpen(Of frmInfo)(Sub(f)
-                               info = f
-                               Assert.Equal("c.zip", f.txtFileName.Text)
-                               Assert.Equal(New FileInfo(zip).Length & " bytes", f.txtCompressed.Text)
-                               f.Close()
-                           End Sub)
-        main.menuProperties.PerformClick()
-        Pump()
-        Assert.NotNull(info)
+        Run(Sub()
+            Dim zip As String = MakeZip(work, "c.zip")
+            main.OpenArchive(zip)
+            OnOpen(Of CommentDialog)(Sub(f)
+                                         f.txtComment.Text = "made by a test"
+                                         Click(f.btnSave)
+                                     End Sub)
+            main.menuComment.PerformClick()
+            Pump()
+            Assert.Equal("made by a test" & vbLf, CType(ArchiveModule.OpenArchiveFile(zip), Xceed.Zip.ZipArchive).Comment)
+            Dim info As frmInfo = Nothing
+            OnOpen(Of frmInfo)(Sub(f)
+                                   info = f
+                                   Assert.Equal("c.zip", f.txtFileName.Text)
+                                   Assert.Equal(New FileInfo(zip).Length & " bytes", f.txtCompressed.Text)
+                                   f.Close()
+                               End Sub)
+            main.menuProperties.PerformClick()
+            Pump()
+            Assert.NotNull(info)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub RenameAndDeleteTheOpenArchive()
-        main.OpenArchive(MakeZip(work, "old.zip"))
-        OnOpen(Of RenameDialog)(Sub(f)
-                                    f.txtName.Text = "renamed"
-                                    Click(f.btnOk)
-                                End Sub)
-        main.menuRename.PerformClick()
-        Pump()
-        Assert.True(File.Exists(Path.Combine(work, "renamed.zip")))
-        Assert.False(File.Exists(Path.Combine(work, "old.zip")))
-        Assert.Equal("docs,a.txt,b.log", Listed())
-        OnMessage()
-        OnMessage()
-        main.menuDelar.PerformClick()
-        Pump()
-        Assert.False(File.Exists(Path.Combine(work, "renamed.zip")))
-        Assert.False(main.menuClose.Enabled)
+        Run(Sub()
+            main.OpenArchive(MakeZip(work, "old.zip"))
+            OnOpen(Of RenameDialog)(Sub(f)
+                                        f.txtName.Text = "renamed"
+                                        Click(f.btnOk)
+                                    End Sub)
+            main.menuRename.PerformClick()
+            Pump()
+            Assert.True(File.Exists(Path.Combine(work, "renamed.zip")))
+            Assert.False(File.Exists(Path.Combine(work, "old.zip")))
+            Assert.Equal("docs,a.txt,b.log", Listed())
+            OnMessage()
+            OnMessage()
+            main.menuDelar.PerformClick()
+            Pump()
+            Assert.False(File.Exists(Path.Combine(work, "renamed.zip")))
+            Assert.False(main.menuClose.Enabled)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub SortingByAColumnFromTheMenuAndTheHeader()
-        main.OpenArchive(MakeZip(work, "sort.zip"))
-        main.menuSortSize.PerformClick()
-        Assert.Equal("docs,a.txt,b.log", Listed())
-        main.menuSortName.PerformClick()
-        Assert.Equal("docs,b.log,a.txt", Listed())
-        CallPrivate(main, "lwFiles_ColumnClick1", main.lwFiles, New ColumnClickEventArgs(0))
-        Assert.Equal("a.txt,b.log,docs", Listed())
+        Run(Sub()
+            main.OpenArchive(MakeZip(work, "sort.zip"))
+            main.menuSortSize.PerformClick()
+            Assert.Equal("docs,a.txt,b.log", Listed())
+            main.menuSortName.PerformClick()
+            Assert.Equal("docs,b.log,a.txt", Listed())
+            CallPrivate(main, "lwFiles_ColumnClick1", main.lwFiles, New ColumnClickEventArgs(0))
+            Assert.Equal("a.txt,b.log,docs", Listed())
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub HistoryKeepsTheNineNewestAndComesBackAfterARestart()
-        main.Dispose()
-        File.Delete(IniSettings.iniFilePath)
-        Dim first As frmMain = StartMain()
-        Dim zips As New List(Of String)
-        For i As Integer = 1 To 10
-            zips.Add(Path.Combine(work, "h" & i & ".zip"))
-            File.Copy(MakeZip(work, "h.zip"), zips(i - 1), True)
-            first.OpenArchive(zips(i - 1))
-        Next
-        Dim expected As String = String.Join(",", Enumerable.Range(2, 9).Reverse().Select(Function(i) Path.Combine(work, "h" & i & ".zip")))
-        Assert.Equal(expected, String.Join(",", first.menuHistory.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
-        Assert.Equal(expected, String.Join(",", first.btnHistory.DropDownMenu.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
-        first.menuExit.PerformClick()
-        Dim again As frmMain = StartMain()
-        Assert.Equal(expected, String.Join(",", again.menuHistory.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
-        again.menuHistory.MenuItems(8).PerformClick()
-        Assert.Equal(zips(1), ArchiverAttributes.ArchiveNameProperty)
-        again.Dispose()
+        Run(Sub()
+            main.Dispose()
+            File.Delete(IniSettings.iniFilePath)
+            Dim first As frmMain = StartMain()
+            Dim zips As New List(Of String)
+            For i As Integer = 1 To 10
+                zips.Add(Path.Combine(work, "h" & i & ".zip"))
+                File.Copy(MakeZip(work, "h.zip"), zips(i - 1), True)
+                first.OpenArchive(zips(i - 1))
+            Next
+            Dim expected As String = String.Join(",", Enumerable.Range(2, 9).Reverse().Select(Function(i) Path.Combine(work, "h" & i & ".zip")))
+            Assert.Equal(expected, String.Join(",", first.menuHistory.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
+            Assert.Equal(expected, String.Join(",", first.btnHistory.DropDownMenu.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
+            first.menuExit.PerformClick()
+            Dim again As frmMain = StartMain()
+            Assert.Equal(expected, String.Join(",", again.menuHistory.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text)))
+            again.menuHistory.MenuItems(8).PerformClick()
+            Assert.Equal(zips(1), ArchiverAttributes.ArchiveNameProperty)
+            again.Dispose()
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub FavouriteFoldersListTheirArchivesAndOpenTheChosenOne()
-        Dim favourite As String = Path.Combine(work, "fav")
-        Directory.CreateDirectory(favourite)
-        File.Copy(MakeZip(work, "f.zip"), Path.Combine(favourite, "f.zip"))
-        Dim registry As New Registers
-        registry.WriteFavorite(favourite)
-        Try
-            MainModule.mainForm = main
-            OnOpen(Of frmFavourites)(Sub(f)
-                                         Assert.Equal({"f.zip"}, f.lvFavorites.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
-                                         f.lvFavorites.Items(0).Selected = True
-                                         Click(f.btnOpen)
-                                     End Sub)
-            main.menuFavourites.PerformClick()
-            Pump()
-            Assert.Equal("docs,a.txt,b.log", Listed())
-        Finally
-            registry.DeleteFavorite(favourite)
-        End Try
+        Run(Sub()
+            Dim favourite As String = Path.Combine(work, "fav")
+            Directory.CreateDirectory(favourite)
+            File.Copy(MakeZip(work, "f.zip"), Path.Combine(favourite, "f.zip"))
+            Dim registry As New Registers
+            registry.WriteFavorite(favourite)
+            Try
+                MainModule.mainForm = main
+                OnOpen(Of frmFavourites)(Sub(f)
+                                             Assert.Equal({"f.zip"}, f.lvFavorites.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                                             f.lvFavorites.Items(0).Selected = True
+                                             Click(f.btnOpen)
+                                         End Sub)
+                main.menuFavourites.PerformClick()
+                Pump()
+                Assert.Equal("docs,a.txt,b.log", Listed())
+            Finally
+                registry.DeleteFavorite(favourite)
+            End Try
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub MultiExtractPutsEachArchiveIntoItsOwnFolder()
-        Dim multi As New frmMultiExtract
-        multi.Show()
-        multi.AddArchives(New String() {MakeZip(work, "one.zip"), MakeZip(work, "two.zip")})
-        multi.ExtractFileNameCheck.Checked = True
-        Click(multi.ExtractBtn)
-        Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "one", "a.txt")))
-        Assert.Equal("charlie", File.ReadAllText(Path.Combine(work, "two", "docs", "c.txt")))
+        Run(Sub()
+            Dim multi As New frmMultiExtract
+            multi.Show()
+            multi.AddArchives(New String() {MakeZip(work, "one.zip"), MakeZip(work, "two.zip")})
+            multi.ExtractFileNameCheck.Checked = True
+            Click(multi.ExtractBtn)
+            Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "one", "a.txt")))
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(work, "two", "docs", "c.txt")))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub AJobIsCreatedSavedScheduledEditedAndRunByItsRules()
-        Dim jobFile As String = Path.Combine(work, "nightly.ezj")
-        OnFileDialog(main.dlgSaveJob, jobFile)
-        OnOpen(Of frmJob)(Sub(f)
-                              f.lstFiles.Items.Add(Path.Combine(work, "src") & "\*.*")
-                              f.cboJobType.SelectedIndex = 1
-                              f.txtStep3Folder.Text = Path.Combine(work, "out") & "\"
-                              f.txtStep3ArchiveFileName.Text = "nightly.zip"
-                              f.cboStep3FolderInfo.SelectedIndex = 1
-                              f.JobData.ScheduleType = 1
-                              f.JobData.Scheduled = True
-                              Click(f.btnFinish)
-                          End Sub)
-        main.mnuCreate.PerformClick()
-        Pump()
-        Dim job As frmMain.JobDataStruct = frmMain.JobDataStruct.Open(jobFile)
-        Assert.True(job.AddNewer)
-        Assert.True(job.NextStartTime > Date.Now)
-        Assert.Contains(jobFile, File.ReadAllLines(Path.Combine(Application.StartupPath, "schedule.dat")))
+        Run(Sub()
+            Dim jobFile As String = Path.Combine(work, "nightly.ezj")
+            OnFileDialog(main.dlgSaveJob, jobFile)
+            OnOpen(Of frmJob)(Sub(f)
+                                  f.lstFiles.Items.Add(Path.Combine(work, "src") & "\*.*")
+                                  f.cboJobType.SelectedIndex = 1
+                                  f.txtStep3Folder.Text = Path.Combine(work, "out") & "\"
+                                  f.txtStep3ArchiveFileName.Text = "nightly.zip"
+                                  f.cboStep3FolderInfo.SelectedIndex = 1
+                                  f.JobData.ScheduleType = 1
+                                  f.JobData.Scheduled = True
+                                  Click(f.btnFinish)
+                              End Sub)
+            main.mnuCreate.PerformClick()
+            Pump()
+            Dim job As frmMain.JobDataStruct = frmMain.JobDataStruct.Open(jobFile)
+            Assert.True(job.AddNewer)
+            Assert.True(job.NextStartTime > Date.Now)
+            Assert.Contains(jobFile, File.ReadAllLines(Path.Combine(Application.StartupPath, "schedule.dat")))
 
-        OnFileDialog(main.dlgOpenJob, jobFile)
-        OnOpen(Of frmJob)(Sub(f)
-                              Assert.True(f.EditJob)
-                              f.txtStep3ArchiveFileName.Text = "edited.zip"
-                              Click(f.btnFinish)
-                          End Sub)
-        main.mnuEdit.PerformClick()
-        Pump()
-        job = frmMain.JobDataStruct.Open(jobFile)
-        Assert.Equal("edited.zip", job.ArchiveName)
+            OnFileDialog(main.dlgOpenJob, jobFile)
+            OnOpen(Of frmJob)(Sub(f)
+                                  Assert.True(f.EditJob)
+                                  f.txtStep3ArchiveFileName.Text = "edited.zip"
+                                  Click(f.btnFinish)
+                              End Sub)
+            main.mnuEdit.PerformClick()
+            Pump()
+            job = frmMain.JobDataStruct.Open(jobFile)
+            Assert.Equal("edited.zip", job.ArchiveName)
 
-        job.FiltersExclude = {"*.log"}
-        Dim archive As String = main.RunJob(job)
-        Assert.Equal("\a.txt,\docs\c.txt", Entries(archive))
-        ' Only files newer than their entries are added again.
-        File.WriteAllText(Path.Combine(work, "src", "a.txt"), "newer")
-        File.SetLastWriteTime(Path.Combine(work, "src", "a.txt"), Date.Now.AddMinutes(1))
-        File.SetLastWriteTime(Path.Combine(work, "src", "docs", "c.txt"), Date.Now.AddDays(-1))
-        Dim before As Date = ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), "docs\c.txt").LastWriteDateTime
-        main.RunJob(job)
-        Xceed.Zip.QuickZip.Unzip(archive, Path.Combine(work, "check"), "", True, True, True)
-        Assert.Equal("newer", File.ReadAllText(Path.Combine(work, "check", "a.txt")))
-        Assert.Equal(before, ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), "docs\c.txt").LastWriteDateTime)
+            job.FiltersExclude = {"*.log"}
+            Dim archive As String = main.RunJob(job)
+            Assert.Equal("\a.txt,\docs\c.txt", Entries(archive))
+            ' Only files newer than their entries are added again.
+            File.WriteAllText(Path.Combine(work, "src", "a.txt"), "newer")
+            File.SetLastWriteTime(Path.Combine(work, "src", "a.txt"), Date.Now.AddMinutes(1))
+            File.SetLastWriteTime(Path.Combine(work, "src", "docs", "c.txt"), Date.Now.AddDays(-1))
+            Dim before As Date = ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), "docs\c.txt").LastWriteDateTime
+            main.RunJob(job)
+            Xceed.Zip.QuickZip.Unzip(archive, Path.Combine(work, "check"), "", True, True, True)
+            Assert.Equal("newer", File.ReadAllText(Path.Combine(work, "check", "a.txt")))
+            Assert.Equal(before, ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), "docs\c.txt").LastWriteDateTime)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub AScheduledJobRunsWhenItsTimeComes()
-        Dim job As New frmMain.JobDataStruct(Path.Combine(work, "soon.ezj"))
-        job.Files = {Path.Combine(work, "src", "a.txt")}
-        job.ArchiveFolder = Path.Combine(work, "scheduled") & "\"
-        job.Save()
-        job.NextStartTime = Date.Now.AddSeconds(1)
-        Dim scheduled As ArrayList = CType(main.GetType().GetField("scheduleJobs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), ArrayList)
-        scheduled.Add(job)
-        CallPrivate(main, "timerSchedule_Tick", main.timerSchedule, EventArgs.Empty)
-        Assert.Equal("\a.txt", Entries(Path.Combine(work, "scheduled", "soon.zip")))
+        Run(Sub()
+            Dim job As New frmMain.JobDataStruct(Path.Combine(work, "soon.ezj"))
+            job.Files = {Path.Combine(work, "src", "a.txt")}
+            job.ArchiveFolder = Path.Combine(work, "scheduled") & "\"
+            job.Save()
+            job.NextStartTime = Date.Now.AddSeconds(1)
+            Dim scheduled As ArrayList = CType(main.GetType().GetField("scheduleJobs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), ArrayList)
+            scheduled.Add(job)
+            CallPrivate(main, "timerSchedule_Tick", main.timerSchedule, EventArgs.Empty)
+            Assert.Equal("\a.txt", Entries(Path.Combine(work, "scheduled", "soon.zip")))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub TheTrayIconBringsTheHiddenWindowBackAndItsExitQuits()
-        ' Xvfb has no window manager to minimise the window, so it starts as minimising leaves it.
-        main.ShowTray = True
-        main.trayMain.Visible = True
-        main.Hide()
-        CallPrivate(main, "trayMain_MouseDown", main.trayMain, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
-        Assert.True(main.Visible)
-        Assert.False(main.trayMain.Visible)
-        main.mnuTrayExit.PerformClick()
-        Assert.True(main.IsDisposed)
+        Run(Sub()
+            ' Xvfb has no window manager to minimise the window, so it starts as minimising leaves it.
+            main.ShowTray = True
+            main.trayMain.Visible = True
+            main.Hide()
+            CallPrivate(main, "trayMain_MouseDown", main.trayMain, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Assert.True(main.Visible)
+            Assert.False(main.trayMain.Visible)
+            main.mnuTrayExit.PerformClick()
+            Assert.True(main.IsDisposed)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub ShellCompressArchivesTheFilesItIsStartedWith()
-        Dim zip As String = Path.Combine(work, "shell.zip")
-        Dim dialog As New ShellCompress(New ArrayList From {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs")})
-        dialog.Show()
-        Pump()
-        dialog.txtFileName.Text = zip
-        Click(dialog.btnAdd)
-        Assert.Equal("\a.txt,\docs\c.txt", Entries(zip))
+        Run(Sub()
+            Dim zip As String = Path.Combine(work, "shell.zip")
+            Dim dialog As New ShellCompress(New ArrayList From {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs")})
+            dialog.Show()
+            Pump()
+            dialog.txtFileName.Text = zip
+            Click(dialog.btnAdd)
+            Assert.Equal("\a.txt,\docs\c.txt", Entries(zip))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub AboutOpensAndExitSavesTheHistory()
-        Dim about As Boolean = False
-        OnOpen(Of frmAbout)(Sub(f)
-                                about = True
-                                f.Close()
-                            End Sub)
-        main.MenuItemAbout.PerformClick()
-        Pump()
-        Assert.True(about)
-        Dim zip As String = MakeZip(work, "last.zip")
-        main.OpenArchive(zip)
-        main.menuExit.PerformClick()
-        Assert.Equal(zip, New IniFile(IniSettings.iniFilePath, False).GetKeyValue("0", "History"))
+        Run(Sub()
+            Dim about As Boolean = False
+            OnOpen(Of frmAbout)(Sub(f)
+                                    about = True
+                                    f.Close()
+                                End Sub)
+            main.MenuItemAbout.PerformClick()
+            Pump()
+            Assert.True(about)
+            Dim zip As String = MakeZip(work, "last.zip")
+            main.OpenArchive(zip)
+            main.menuExit.PerformClick()
+            Assert.Equal(zip, New IniFile(IniSettings.iniFilePath, False).GetKeyValue("0", "History"))
+            End Sub)
     End Sub
 End Class

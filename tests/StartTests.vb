@@ -9,31 +9,35 @@ Public Class StartTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In New ArrayList(Application.OpenForms)
-            f.Dispose()
-        Next
+        Run(Sub()
+                For Each f As Form In New ArrayList(Application.OpenForms)
+                    f.Dispose()
+                Next
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub MainWindowComesAfterTheLicenceStatusAndOpensAnArchive()
-        Dim status As String = Nothing
-        OnOpen(Of frmStatus)(Sub(f)
-                                 status = f.Controls(0).Text
-                                 f.Close()
-                             End Sub)
-        Dim main As New frmMain(True)
-        main.Show()
-        Pump()
-        Assert.Contains("Unregistered", status)
-        Assert.True(File.Exists(IniSettings.iniFilePath))
+        Run(Sub()
+            Dim status As String = Nothing
+            OnOpen(Of frmStatus)(Sub(f)
+                                     status = f.Controls(0).Text
+                                     f.Close()
+                                 End Sub)
+            Dim main As New frmMain(True)
+            main.Show()
+            Pump()
+            Assert.Contains("Unregistered", status)
+            Assert.True(File.Exists(IniSettings.iniFilePath))
 
-        File.WriteAllText(Path.Combine(work, "a.txt"), "a")
-        Dim zip As String = Path.Combine(work, "t.zip")
-        Dim archive = ArchiveModule.OpenArchiveFile(zip)
-        Call New Xceed.FileSystem.DiskFile(Path.Combine(work, "a.txt")).CopyTo(archive, True)
-        main.OpenArchive(zip)
-        Assert.Equal("a.txt", main.lwFiles.Items(0).Text)
-        Assert.Equal(1, main.imglFilesSmallIcons.Images.Count)
-        Assert.Equal("Total 1 files", main.statSec.Text)
+            File.WriteAllText(Path.Combine(work, "a.txt"), "a")
+            Dim zip As String = Path.Combine(work, "t.zip")
+            Dim archive = ArchiveModule.OpenArchiveFile(zip)
+            Call New Xceed.FileSystem.DiskFile(Path.Combine(work, "a.txt")).CopyTo(archive, True)
+            main.OpenArchive(zip)
+            Assert.Equal("a.txt", main.lwFiles.Items(0).Text)
+            Assert.Equal(1, main.imglFilesSmallIcons.Images.Count)
+            Assert.Equal("Total 1 files", main.statSec.Text)
+            End Sub)
     End Sub
 End Class

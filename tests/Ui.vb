@@ -2,6 +2,45 @@ Imports System.Reflection
 
 ''' <summary>Answers the modal dialogs a job opens, from the UI loop that waits on them.</summary>
 Public Module Ui
+    Private ReadOnly uiWork As New Collections.Concurrent.BlockingCollection(Of Action)
+    Private uiThread As Threading.Thread
+
+    ''' <summary>
+    ''' Runs a test's body on the one thread that all the tests' windows live on, as the program's
+    ''' own UI thread runs; a body that does not end within two minutes fails its test.
+    ''' </summary>
+    Public Sub Run(ByVal body As Action)
+        SyncLock uiWork
+            If uiThread Is Nothing Then
+                uiThread = New Threading.Thread(Sub()
+                                                    For Each work As Action In uiWork.GetConsumingEnumerable()
+                                                        work()
+                                                    Next
+                                                End Sub) With {.IsBackground = True}
+                uiThread.SetApartmentState(Threading.ApartmentState.STA)
+                uiThread.Start()
+            End If
+        End SyncLock
+        Dim failure As Exception = Nothing
+        Dim done As New Threading.ManualResetEventSlim
+        uiWork.Add(Sub()
+                       Try
+                           body()
+                       Catch ex As Exception
+                           failure = ex
+                       Finally
+                           done.Set()
+                       End Try
+                   End Sub)
+        If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The test's window work did not end.")
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Public Function RunFor(Of T)(ByVal body As Func(Of T)) As T
+        Dim result As T
+        Run(Sub() result = body())
+        Return result
+    End Function
     ''' <summary>Runs answer once on the first visible form that fits, when the UI loop is idle.</summary>
     Public Sub OnOpen(ByVal fits As Func(Of Form, Boolean), ByVal answer As Action(Of Form))
         Dim handler As EventHandler = Nothing
