@@ -44,14 +44,15 @@ Public Class ShellCompress
 
         frmProgrform = New ArchiverWithProgressForm("Archiving ", ZipAttributes, ArchiverWithProgressForm.StorePathsEnum.Relative)
 
-        ' The attributes are read from the controls before this Close; after it, only
-        ' ZipAttributes and the shared archive name carry the choices. Closing, not disposing,
-        ' lets the dialog end under Mono while the progress form pumps messages.
-        Me.Close()
+        ' The attributes are read from the controls before this dialog is hidden; after it, only
+        ' ZipAttributes and the shared archive name carry the choices. It is closed once the
+        ' archive is written, which ends the program when the dialog is its main window.
+        Me.Hide()
         frmProgrform.Show()
         frmProgrform.ArchivateOrUpdate()
         ' The progress form is disposed as soon as ArchivateOrUpdate returns.
         frmProgrform.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub InitializeHashTable()
