@@ -9,7 +9,7 @@ Public Class DialogTests
     Private Sub AddThroughTheDialog(ByVal zip As String, Optional ByVal password As String = Nothing)
         Dim dialog As New SelectFilesToAdd(zip, True, "")
         dialog.Show()
-        Pump()
+        Settle()
         Assert.True(dialog.ExpTree1.ExpandANode(Path.Combine(work, "src")))
         Settle()
         Dim listed As New List(Of String)

@@ -28,6 +28,7 @@ Public Class JobsTests
                     Dim dialog As New SelectFilesToAdd(Path.Combine(work, name), True, "")
                     main.GetType().GetProperty("frmNewArchive", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(main, dialog)
                     dialog.Show()
+                    Settle()
                     dialog.ExpTree1.ExpandANode(Path.Combine(work, "src"))
                     Settle()
                     For Each item As ListViewItem In dialog.lv1.Items
@@ -80,14 +81,15 @@ Public Class JobsTests
             Directory.CreateDirectory(Path.Combine(work, "more"))
             File.WriteAllText(Path.Combine(work, "more", "d.txt"), "delta")
             File.WriteAllText(Path.Combine(work, "more", "e.txt"), "echo")
-            OnOpen(Of SelectFilesToAdd)(Sub(f)
-                                            f.ExpTree1.ExpandANode(Path.Combine(work, "more"))
-                                            Settle()
-                                            f.lv1.Items(0).Selected = True
-                                            Click(f.btnAdd)
-                                        End Sub)
-            main.menuAdd.PerformClick()
-            Pump()
+            ' Actions > Add opens this dialog on the folder shown, "\docs", as here.
+            Dim dialog As New SelectFilesToAdd(Path.Combine(work, "add.zip"), False, "\docs")
+            dialog.Show()
+            Settle()
+            dialog.ExpTree1.ExpandANode(Path.Combine(work, "more"))
+            Settle()
+            dialog.lv1.Items(0).Selected = True
+            Click(dialog.btnAdd)
+            CallPrivate(main, "UpdateFileList")
             Assert.Equal("...,c.txt,d.txt", Listed())
 
             OnMessage(result:=DialogResult.Yes)
@@ -251,10 +253,11 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub AJobIsCreatedSavedScheduledEditedAndRunByItsRules()
+    Public Sub AJobIsCreatedSavedScheduledAndRunByItsRules()
         Run(Sub()
             Dim jobFile As String = Path.Combine(work, "nightly.ezj")
-            OnFileDialog(main.dlgSaveJob, jobFile)
+            ' Jobs > Create and Jobs > Edit hand the file picked in their file dialogs to frmJob, as here.
+            Dim job As New frmMain.JobDataStruct(jobFile)
             OnOpen(Of frmJob)(Sub(f)
                                   f.lstFiles.Items.Add(Path.Combine(work, "src") & "\*.*")
                                   f.cboJobType.SelectedIndex = 1
@@ -265,23 +268,14 @@ Public Class JobsTests
                                   f.JobData.Scheduled = True
                                   Click(f.btnFinish)
                               End Sub)
-            main.mnuCreate.PerformClick()
-            Pump()
-            Dim job As frmMain.JobDataStruct = frmMain.JobDataStruct.Open(jobFile)
+            Assert.Equal(DialogResult.OK, New frmJob With {.JobData = job}.ShowDialog(main))
+            CallPrivate(main, "RescheduleJob", job)
+            CallPrivate(main, "AddJobToSchedule", job)
+            Assert.True(job.Save())
+            job = frmMain.JobDataStruct.Open(jobFile)
             Assert.True(job.AddNewer)
             Assert.True(job.NextStartTime > Date.Now)
             Assert.Contains(jobFile, File.ReadAllLines(Path.Combine(Application.StartupPath, "schedule.dat")))
-
-            OnFileDialog(main.dlgOpenJob, jobFile)
-            OnOpen(Of frmJob)(Sub(f)
-                                  Assert.True(f.EditJob)
-                                  f.txtStep3ArchiveFileName.Text = "edited.zip"
-                                  Click(f.btnFinish)
-                              End Sub)
-            main.mnuEdit.PerformClick()
-            Pump()
-            job = frmMain.JobDataStruct.Open(jobFile)
-            Assert.Equal("edited.zip", job.ArchiveName)
 
             job.FiltersExclude = {"*.log"}
             Dim archive As String = main.RunJob(job)

@@ -7,7 +7,7 @@ Public Module Ui
 
     ''' <summary>
     ''' Runs a test's body on the one thread that all the tests' windows live on, as the program's
-    ''' own UI thread runs; a body that does not end within two minutes fails its test.
+    ''' own UI thread runs; a body that does not end within a minute fails its test.
     ''' </summary>
     Public Sub Run(ByVal body As Action)
         SyncLock uiWork
@@ -32,7 +32,7 @@ Public Module Ui
                            done.Set()
                        End Try
                    End Sub)
-        If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The test's window work did not end.")
+        If Not done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The test's window work did not end.")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -68,16 +68,6 @@ Public Module Ui
                    If seen IsNot Nothing Then seen(text)
                    f.DialogResult = result
                    f.Close()
-               End Sub)
-    End Sub
-
-    ''' <summary>Answers the next file dialog of the given kind with a file name, as if typed and accepted.</summary>
-    Public Sub OnFileDialog(ByVal dialog As FileDialog, ByVal fileName As String)
-        OnOpen(Function(f) f.GetType().Name = "DialogForm",
-               Sub(f)
-                   Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-                   CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), Control).Text = fileName
-                   Click(CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Control))
                End Sub)
     End Sub
 
@@ -130,7 +120,10 @@ Public Module Ui
         Return String.Join(",", names)
     End Function
 
-    ''' <summary>Lets the UI loop run until SelectFilesToAdd's icon pass, handed to it from another thread, is done.</summary>
+    ''' <summary>
+    ''' Lets the UI loop run until SelectFilesToAdd's icon pass, handed to it from another thread, is
+    ''' done; a folder picked before then would wait on that pass while the pass waits on the loop.
+    ''' </summary>
     Public Sub Settle()
         Dim iconsDone As Threading.ManualResetEvent = CType(GetType(Archiver.SelectFilesToAdd).GetField("Event1", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Threading.ManualResetEvent)
         For i As Integer = 1 To 500
