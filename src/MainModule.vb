@@ -11,7 +11,7 @@ Module MainModule
     <STAThread()>
     Public Sub Main(ByVal args() As String)
         Application.EnableVisualStyles()
-        If args.Length = 1 AndAlso File.Exists(args(0)) AndAlso Array.IndexOf(New String() {".zip", ".tar", ".gz"}, Path.GetExtension(args(0)).ToLower()) >= 0 Then
+        If args.Length = 1 AndAlso File.Exists(args(0)) AndAlso Array.IndexOf(General.GetFormats(), "*" & Path.GetExtension(args(0)).ToLower()) >= 0 Then
             mainForm = New frmMain(True)
             ' Opened once the window has loaded, so the licence check in frmMain_Load comes first.
             AddHandler mainForm.Shown, Sub() mainForm.OpenArchive(Path.GetFullPath(args(0)))

@@ -59,6 +59,8 @@ Namespace Xceed.FileSystem
         Public Entries As New Dictionary(Of String, ArchiveEntry)(StringComparer.OrdinalIgnoreCase)
         Private ReadOnly removed As New List(Of String)
         Private stamp As String
+        ''' <summary>The archive's bytes as Load last read them, which the entries read from.</summary>
+        Private onDisk As Byte()
         Private dirty, commentChanged As Boolean
         Public UpdateDepth As Integer
         Public Comment As String = ""
@@ -127,7 +129,8 @@ Namespace Xceed.FileSystem
             Dim now As String = CurrentStamp()
             If now = stamp Then Return
             Entries.Clear() : removed.Clear() : Comment = "" : commentChanged = False
-            Dim whole As Byte() = ReadWhole()
+            onDisk = ReadWhole()
+            Dim whole As Byte() = onDisk
             If whole IsNot Nothing Then
                 Select Case Kind
                     Case ArchiveKind.Zip
@@ -191,7 +194,7 @@ Namespace Xceed.FileSystem
         ''' <summary>Returns an entry's content; a wrong password raises InvalidDecryptionPasswordException.</summary>
         Public Function Read(ByVal e As ArchiveEntry) As Byte()
             If e.Data IsNot Nothing Then Return e.Data
-            Dim whole As Byte() = ReadWhole()
+            Dim whole As Byte() = onDisk
             Dim result As New MemoryStream
             Select Case Kind
                 Case ArchiveKind.Zip
@@ -262,7 +265,8 @@ Namespace Xceed.FileSystem
 
         ''' <summary>Writes the pending changes into the archive file.</summary>
         Public Sub Save()
-            Dim whole As Byte() = ReadWhole()
+            Load()
+            Dim whole As Byte() = onDisk
             Dim output As New MemoryStream
             Select Case Kind
                 Case ArchiveKind.Zip
