@@ -99,7 +99,7 @@ Public Class SearchForm
                 mainForm.CloseArchive()
                 mainForm.OpenArchive(OpenArchiveDialog.FileName)
 
-                caller.Dispose()
+                caller.DialogResult = DialogResult.Cancel
                 Me.Dispose()
             End If
             Exit Sub
@@ -160,12 +160,26 @@ Public Class SearchForm
             Try
                 ScanDirectory(dr)
             Catch ex As IO.IOException
-                MessageBox.Show("Unable to scan drive " & dr)
+                OnUiThread(Sub() MessageBox.Show("Unable to scan drive " & dr))
             End Try
         Next
         isScanning = False
-        btnOK.Enabled = True
-        lblSearchingDirectory.Text = "Search has been completed"
+        OnUiThread(Sub()
+                       btnOK.Enabled = True
+                       lblSearchingDirectory.Text = "Search has been completed"
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The scan runs on its own thread, so it changes the dialog and the list on the thread that
+    ''' owns them.
+    ''' </summary>
+    Private Sub OnUiThread(ByVal change As MethodInvoker)
+        If InvokeRequired Then
+            Invoke(change)
+        Else
+            change()
+        End If
     End Sub
 
     ''' <summary>
@@ -179,8 +193,10 @@ Public Class SearchForm
         ScanFiles(targetDirectory)
         folderscount += 1
         ' After 12 folders and 3 matches, this reads "Searched 12, 3 found".
-        lblSearchedFiles.Text = "Searched " & folderscount.ToString & ", " & filescount.ToString & " found"
-        lblSearchingDirectory.Text = dirptr
+        OnUiThread(Sub()
+                       lblSearchedFiles.Text = "Searched " & folderscount.ToString & ", " & filescount.ToString & " found"
+                       lblSearchingDirectory.Text = dirptr
+                   End Sub)
 
         If IncludeSubdir Then
             Dim subdirs() As String
@@ -203,7 +219,7 @@ Public Class SearchForm
 
             ' The count rises only when the row was added. A file whose date cannot be read is
             ' left out.
-            Component.Items.AddRange(New ListViewItem() {i})
+            OnUiThread(Sub() Component.Items.AddRange(New ListViewItem() {i}))
             filescount += 1
 
         Catch ex As Exception
@@ -226,13 +242,13 @@ Public Class SearchForm
                 Next
             Next
         Catch ex As ArgumentNullException
-            MessageBox.Show(Me, "Null path", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            OnUiThread(Sub() MessageBox.Show(Me, "Null path", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information))
         Catch e As System.Security.SecurityException
-            MessageBox.Show("No permission", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            OnUiThread(Sub() MessageBox.Show("No permission", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information))
         Catch e As ArgumentException
-            MessageBox.Show("Path is an empty string, contains only white spaces, or contains invalid characters", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            OnUiThread(Sub() MessageBox.Show("Path is an empty string, contains only white spaces, or contains invalid characters", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information))
         Catch e As System.IO.DirectoryNotFoundException
-            MessageBox.Show("Path does not exist", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            OnUiThread(Sub() MessageBox.Show("Path does not exist", "Search", MessageBoxButtons.OK, MessageBoxIcon.Information))
 
         Catch ex As Exception
         End Try

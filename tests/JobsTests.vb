@@ -47,7 +47,8 @@ Public Class JobsTests
                 Dim attributes As New ArchiverAttributes
                 attributes.SetAttributes(6, 8, 0, Path.Combine(work, name), New ArrayList From {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs") & "\*.*"}, True, 0, False)
                 Call New ArchiverWithProgressForm("Archiving ", attributes).ArchivateOrUpdate()
-                main.OpenArchive(Path.Combine(work, name))
+                OnFilePick(Path.Combine(work, name))
+                main.menuOpen.PerformClick()
                 Assert.Equal("docs,a.txt", Listed())
                 Assert.Equal("Total 2 files", main.statSec.Text)
                 Press(Keys.Enter, "docs")
@@ -156,6 +157,28 @@ Public Class JobsTests
             End Sub)
     End Sub
 
+    ''' <summary>Needs the PDF printer that the README sets up as the default printer.</summary>
+    <Fact>
+    Public Sub PrintSendsTheArchivesListingToThePrinter()
+        Dim pdfs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before As Integer = If(Directory.Exists(pdfs), Directory.GetFiles(pdfs, "*.pdf").Length, 0)
+        Dim zip As String = MakeZip(work, "printed.zip")
+        Run(Sub()
+            main.OpenArchive(zip)
+            main.menuPrint.PerformClick()
+            End Sub)
+        For i As Integer = 1 To 300
+            If Directory.Exists(pdfs) AndAlso Directory.GetFiles(pdfs, "*.pdf").Length > before Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Dim newest As String = New DirectoryInfo(pdfs).GetFiles("*.pdf").OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
+        Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", """" & newest & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
+        text.Start()
+        Dim printed As String = text.StandardOutput.ReadToEnd()
+        Assert.Contains("printed.zip", printed)
+        Assert.Contains("c.txt", printed)
+    End Sub
+
     <Fact>
     Public Sub RenameAndDeleteTheOpenArchive()
         Run(Sub()
@@ -175,6 +198,32 @@ Public Class JobsTests
             Pump()
             Assert.False(File.Exists(Path.Combine(work, "renamed.zip")))
             Assert.False(main.menuClose.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ManageArchiveCopiesMovesAndMakesAShortcutInTheFolderPicked()
+        Run(Sub()
+            Dim zip As String = MakeZip(work, "managed.zip")
+            Dim copies As String = Directory.CreateDirectory(Path.Combine(work, "copies")).FullName
+            Dim moved As String = Directory.CreateDirectory(Path.Combine(work, "moved")).FullName
+            main.OpenArchive(zip)
+            OnFolderPick(copies)
+            OnMessage()
+            main.menuCopy.PerformClick()
+            Pump()
+            Assert.Equal(File.ReadAllBytes(zip), File.ReadAllBytes(Path.Combine(copies, "managed.zip")))
+            OnFolderPick(moved)
+            OnMessage()
+            main.menuMove.PerformClick()
+            Pump()
+            Assert.False(File.Exists(zip))
+            Assert.True(File.Exists(Path.Combine(moved, "managed.zip")))
+            Assert.Equal(moved & "\managed.zip", ArchiverAttributes.ArchiveNameProperty)
+            OnFolderPick(work)
+            main.menuShortcut.PerformClick()
+            Pump()
+            Assert.Contains("Target=" & Path.Combine(moved, "managed.zip"), File.ReadAllText(Path.Combine(work, "ShortCut to managed.lnk")))
             End Sub)
     End Sub
 
@@ -240,6 +289,44 @@ Public Class JobsTests
     End Sub
 
     <Fact>
+    Public Sub SearchListsTheFavouriteFoldersArchivesOrOpensABrowsedOne()
+        Run(Sub()
+            Dim favourite As String = Directory.CreateDirectory(Path.Combine(work, "searched")).FullName
+            Dim zip As String = Path.Combine(favourite, "s.zip")
+            File.Copy(MakeZip(work, "s.zip"), zip)
+            Dim registry As New Registers
+            registry.WriteFavorite(favourite)
+            Try
+                MainModule.mainForm = main
+                Dim found As String() = Nothing
+                OnOpen(Of frmFavourites)(Sub(f)
+                                             f.lvFavorites.Items.Clear()
+                                             Click(f.btnSearch)
+                                         End Sub)
+                OnOpen(Of SearchForm)(Sub(s)
+                                          s.rbSFavorite.Checked = True
+                                          Click(s.btnOK)
+                                      End Sub)
+                ' The search runs on its own thread; browsing follows once it says it is done.
+                OnOpen(Function(f) TypeOf f Is SearchForm AndAlso CType(f, SearchForm).lblSearchingDirectory.Text = "Search has been completed",
+                       Sub(s)
+                           found = Application.OpenForms.OfType(Of frmFavourites)().Single().lvFavorites.Items.Cast(Of ListViewItem)().Select(Function(i) Path.Combine(i.SubItems(2).Text, i.Text)).ToArray()
+                           CType(s, SearchForm).rbSBrowse.Checked = True
+                           OnFilePick(zip)
+                           Click(CType(s, SearchForm).btnOK)
+                       End Sub)
+                main.menuFavourites.PerformClick()
+                Pump()
+                Assert.Contains(zip, found)
+                Assert.Equal(zip, ArchiverAttributes.ArchiveNameProperty)
+                Assert.Equal("docs,a.txt,b.log", Listed())
+            Finally
+                registry.DeleteFavorite(favourite)
+            End Try
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MultiExtractPutsEachArchiveIntoItsOwnFolder()
         Run(Sub()
             Dim multi As New frmMultiExtract
@@ -253,11 +340,10 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub AJobIsCreatedSavedScheduledAndRunByItsRules()
+    Public Sub AJobIsCreatedEditedScheduledAndRunByItsRules()
         Run(Sub()
             Dim jobFile As String = Path.Combine(work, "nightly.ezj")
-            ' Jobs > Create and Jobs > Edit hand the file picked in their file dialogs to frmJob, as here.
-            Dim job As New frmMain.JobDataStruct(jobFile)
+            OnFilePick(jobFile)
             OnOpen(Of frmJob)(Sub(f)
                                   f.lstFiles.Items.Add(Path.Combine(work, "src") & "\*.*")
                                   f.cboJobType.SelectedIndex = 1
@@ -268,18 +354,32 @@ Public Class JobsTests
                                   f.JobData.Scheduled = True
                                   Click(f.btnFinish)
                               End Sub)
-            Assert.Equal(DialogResult.OK, New frmJob With {.JobData = job}.ShowDialog(main))
-            CallPrivate(main, "RescheduleJob", job)
-            CallPrivate(main, "AddJobToSchedule", job)
-            Assert.True(job.Save())
-            job = frmMain.JobDataStruct.Open(jobFile)
+            main.mnuCreate.PerformClick()
+            Pump()
+            Dim job As frmMain.JobDataStruct = frmMain.JobDataStruct.Open(jobFile)
             Assert.True(job.AddNewer)
             Assert.True(job.NextStartTime > Date.Now)
             Assert.Contains(jobFile, File.ReadAllLines(Path.Combine(Application.StartupPath, "schedule.dat")))
+            OnFilePick(jobFile)
+            OnOpen(Of frmJob)(Sub(f)
+                                  Assert.Equal("nightly.zip", f.txtStep3ArchiveFileName.Text)
+                                  f.txtStep3ArchiveFileName.Text = "edited.zip"
+                                  Click(f.btnFinish)
+                              End Sub)
+            main.mnuEdit.PerformClick()
+            Pump()
+            Assert.Equal("edited.zip", frmMain.JobDataStruct.Open(jobFile).ArchiveName)
+            OnFilePick(jobFile)
+            main.mnuRun.PerformClick()
+            Pump()
+            Assert.Equal(Path.Combine(work, "out") & "\edited.zip", ArchiverAttributes.ArchiveNameProperty)
 
+            job = frmMain.JobDataStruct.Open(jobFile)
             job.FiltersExclude = {"*.log"}
+            job.ReplaceArchive = True
             Dim archive As String = main.RunJob(job)
             Assert.Equal("\a.txt,\docs\c.txt", Entries(archive))
+            job.ReplaceArchive = False
             ' Only files newer than their entries are added again.
             File.WriteAllText(Path.Combine(work, "src", "a.txt"), "newer")
             File.SetLastWriteTime(Path.Combine(work, "src", "a.txt"), Date.Now.AddMinutes(1))

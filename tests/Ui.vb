@@ -71,6 +71,37 @@ Public Module Ui
                End Sub)
     End Sub
 
+    ''' <summary>Picks folder in the next folder browser and presses its OK.</summary>
+    Public Sub OnFolderPick(ByVal folder As String)
+        OnDialog(Of FolderBrowserDialog)(Sub(browser) GetType(FolderBrowserDialog).GetField("selectedPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(browser, folder))
+    End Sub
+
+    ''' <summary>
+    ''' Names file in the next file dialog and presses its OK, once the dialog's folder listing,
+    ''' which hands its result to the UI loop from another thread, is done.
+    ''' </summary>
+    Public Sub OnFilePick(ByVal file As String)
+        ' As its own OK button does, the dialog is told that its closing is no cancel.
+        OnDialog(Of FileDialog)(Sub(dialog)
+                                    dialog.FileName = file
+                                    GetType(FileDialog).GetField("disable_form_closed_event", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(dialog, True)
+                                End Sub,
+                                Function(dialog)
+                                    Dim vfs As Object = GetType(FileDialog).GetField("vfs", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+                                    Dim worker As Threading.Thread = CType(vfs.GetType().GetField("worker", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(vfs), Threading.Thread)
+                                    Return worker Is Nothing OrElse Not worker.IsAlive
+                                End Function)
+    End Sub
+
+    Private Sub OnDialog(Of T As CommonDialog)(ByVal answer As Action(Of T), Optional ByVal ready As Func(Of T, Boolean) = Nothing)
+        Dim owner As Func(Of Form, Object) = Function(f) f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+        OnOpen(Function(f) f.GetType().Name = "DialogForm" AndAlso TypeOf owner(f) Is T AndAlso (ready Is Nothing OrElse ready(CType(owner(f), T))),
+               Sub(f)
+                   answer(CType(owner(f), T))
+                   f.DialogResult = DialogResult.OK
+               End Sub)
+    End Sub
+
     ''' <summary>Calls a private member of the program, such as an event handler.</summary>
     Public Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
