@@ -161,20 +161,24 @@ Public Class JobsTests
     <Fact>
     Public Sub PrintSendsTheArchivesListingToThePrinter()
         Dim pdfs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before As Integer = If(Directory.Exists(pdfs), Directory.GetFiles(pdfs, "*.pdf").Length, 0)
-        Dim zip As String = MakeZip(work, "printed.zip")
+        Dim before As Date = Date.UtcNow.AddSeconds(-1)
         Run(Sub()
-            main.OpenArchive(zip)
+            main.OpenArchive(MakeZip(work, "printed.zip"))
             main.menuPrint.PerformClick()
             End Sub)
+        ' The printer writes its PDF file a while after the job is handed to it.
+        Dim printed As String = ""
         For i As Integer = 1 To 300
-            If Directory.Exists(pdfs) AndAlso Directory.GetFiles(pdfs, "*.pdf").Length > before Then Exit For
+            For Each pdf As FileInfo In If(Directory.Exists(pdfs), New DirectoryInfo(pdfs).GetFiles("*.pdf"), {}).Where(Function(f) f.LastWriteTimeUtc >= before)
+                Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", """" & pdf.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}}
+                text.Start()
+                printed = text.StandardOutput.ReadToEnd()
+                text.WaitForExit()
+                If printed.Contains("printed.zip") Then Exit For
+            Next
+            If printed.Contains("printed.zip") Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Dim newest As String = New DirectoryInfo(pdfs).GetFiles("*.pdf").OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
-        Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", """" & newest & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
-        text.Start()
-        Dim printed As String = text.StandardOutput.ReadToEnd()
         Assert.Contains("printed.zip", printed)
         Assert.Contains("c.txt", printed)
     End Sub
@@ -408,15 +412,29 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub TheTrayIconBringsTheHiddenWindowBackAndItsExitQuits()
+    Public Sub MinimisingHidesTheWindowBehindTheTrayIconThatBringsItBack()
         Run(Sub()
-            ' Xvfb has no window manager to minimise the window, so it starts as minimising leaves it.
             main.ShowTray = True
+            ' As minimising leaves it: hidden, with the icon shown.
             main.trayMain.Visible = True
             main.Hide()
             CallPrivate(main, "trayMain_MouseDown", main.trayMain, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             Assert.True(main.Visible)
             Assert.False(main.trayMain.Visible)
+            ' Only a window manager minimises a window and tells it so.
+            Dim manager As Process = Process.Start("openbox")
+            Try
+                For i As Integer = 1 To 100
+                    main.WindowState = FormWindowState.Minimized
+                    Pump()
+                    If main.trayMain.Visible Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+                Assert.False(main.Visible)
+                Assert.True(main.trayMain.Visible)
+            Finally
+                manager.Kill()
+            End Try
             main.mnuTrayExit.PerformClick()
             Assert.True(main.IsDisposed)
             End Sub)
