@@ -274,8 +274,12 @@ Public Class JobsTests
             Dim favourite As String = Path.Combine(work, "fav")
             Directory.CreateDirectory(favourite)
             File.Copy(MakeZip(work, "f.zip"), Path.Combine(favourite, "f.zip"))
-            Dim registry As New Registers
-            registry.WriteFavorite(favourite)
+            ' The favourites' Options dialog adds the folder picked in its folder browser.
+            Dim options As New WinZipOptionsForm
+            options.ShowFavorites()
+            options.Show()
+            OnFolderPick(favourite)
+            Click(options.btnAdd)
             Try
                 MainModule.mainForm = main
                 OnOpen(Of frmFavourites)(Sub(f)
@@ -286,8 +290,12 @@ Public Class JobsTests
                 main.menuFavourites.PerformClick()
                 Pump()
                 Assert.Equal("docs,a.txt,b.log", Listed())
+                options.lvFavorites.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = favourite).Selected = True
+                Click(options.btnRemove)
+                Assert.DoesNotContain(favourite, options.GetFavorites())
             Finally
-                registry.DeleteFavorite(favourite)
+                options.Close()
+                Call New Registers().DeleteFavorite(favourite)
             End Try
             End Sub)
     End Sub
@@ -335,11 +343,15 @@ Public Class JobsTests
         Run(Sub()
             Dim multi As New frmMultiExtract
             multi.Show()
-            multi.AddArchives(New String() {MakeZip(work, "one.zip"), MakeZip(work, "two.zip")})
+            Dim archives As String = Directory.CreateDirectory(Path.Combine(work, "archives")).FullName
+            File.Copy(MakeZip(work, "one.zip"), Path.Combine(archives, "one.zip"))
+            File.Copy(Path.Combine(work, "one.zip"), Path.Combine(archives, "two.zip"))
+            OnFolderPick(archives)
+            Click(multi.AddFoldersBtn)
             multi.ExtractFileNameCheck.Checked = True
             Click(multi.ExtractBtn)
-            Assert.Equal("alpha", File.ReadAllText(Path.Combine(work, "one", "a.txt")))
-            Assert.Equal("charlie", File.ReadAllText(Path.Combine(work, "two", "docs", "c.txt")))
+            Assert.Equal("alpha", File.ReadAllText(Path.Combine(archives, "one", "a.txt")))
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(archives, "two", "docs", "c.txt")))
             End Sub)
     End Sub
 
