@@ -169,13 +169,12 @@ Public Class JobsTests
         ' The printer writes its PDF file a while after the job is handed to it.
         Dim printed As String = ""
         For i As Integer = 1 To 300
-            For Each pdf As FileInfo In If(Directory.Exists(pdfs), New DirectoryInfo(pdfs).GetFiles("*.pdf"), {}).Where(Function(f) f.LastWriteTimeUtc >= before)
-                Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", """" & pdf.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}}
-                text.Start()
+            Dim pdf As FileInfo = If(Directory.Exists(pdfs), New DirectoryInfo(pdfs).GetFiles("*.pdf"), {}).Where(Function(f) f.LastWriteTimeUtc >= before).OrderBy(Function(f) f.LastWriteTimeUtc).LastOrDefault()
+            If pdf IsNot Nothing Then
+                Dim text As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 printed = text.StandardOutput.ReadToEnd()
                 text.WaitForExit()
-                If printed.Contains("printed.zip") Then Exit For
-            Next
+            End If
             If printed.Contains("printed.zip") Then Exit For
             Threading.Thread.Sleep(100)
         Next
