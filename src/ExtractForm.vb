@@ -85,7 +85,7 @@ Public Class ExtractForm
                 System.Diagnostics.Process.Start(cboPath.Text)
                 cbOpenFolder.Checked = False
             End If
-            Dispose()
+            Close()
         Catch
             MessageBox.Show(Me, "An unexpected error encountered", "Extract Archive", _
             MessageBoxButtons.OK, MessageBoxIcon.Information)

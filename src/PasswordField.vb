@@ -40,7 +40,7 @@ Public Class PasswordField
         ' An empty password never raises PasswordOk; the form stays open for another try.
         If txtPassword.Text <> "" Then
             RaiseEvent PasswordOk(txtPassword.Text)
-            Me.Dispose()
+            Me.Close()
         Else
             MsgBox("Input password please.", MsgBoxStyle.Exclamation, "LS Archiver")
         End If

@@ -23,7 +23,7 @@ Public Class RenameDialog
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Dispose()
+        Close()
     End Sub
 
 End Class

@@ -142,8 +142,7 @@ Public Class frmJob
             DialogResult = Windows.Forms.DialogResult.Cancel
             Close()
         Else
-            ' btnExit has DialogResult Cancel, which would close the form. Resetting it to None
-            ' keeps the dialog open when the user answers No.
+            ' btnExit carries no DialogResult, so answering No keeps the dialog open.
             DialogResult = Windows.Forms.DialogResult.None
         End If
     End Sub

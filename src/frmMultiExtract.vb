@@ -355,7 +355,7 @@ Public Class frmMultiExtract
             MsgBox("Error", MsgBoxStyle.OkOnly)
         Catch ex As System.Exception
             MessageBox.Show("Error occurred during this operation", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Me.Dispose()
+            Me.Close()
             Exit Sub
         End Try
     End Sub
@@ -410,7 +410,7 @@ Public Class frmMultiExtract
                 zipArch.DefaultDecryptionPassword = password
             End If
         Else
-            ' Once the dialog is cancelled, a later wrong-password error disposes the form instead
+            ' Once the dialog is cancelled, a later wrong-password error closes the form instead
             ' of asking again.
             repeat = False
             Return False
@@ -424,7 +424,7 @@ Public Class frmMultiExtract
             ControlPassword(True)
             UnzipFiles()
         Else
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 
@@ -432,7 +432,7 @@ Public Class frmMultiExtract
     Private Sub DoDeactivate()
         setEntireProgressValue(100)
         SetFileProgressValue(100)
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub DoActivate()
@@ -505,7 +505,7 @@ Public Class frmMultiExtract
     Private Sub m_events_ItemProgression(ByVal sender As System.Object, ByVal e As Xceed.FileSystem.ItemProgressionEventArgs) Handles m_events.ItemProgression
         If Abort Then
             ' Throwing here is what stops a copy in progress once Close has set Abort. The
-            ' exception reaches the general catch in UnzipFiles, which disposes the form.
+            ' exception reaches the general catch in UnzipFiles, which closes the form.
             Throw New System.Exception()
         End If
     End Sub

@@ -5,28 +5,36 @@ Imports Xceed.FileSystem
 Public Class DialogTests
     Private ReadOnly work As String = MakeFiles()
 
-    ''' <summary>Picks a folder in SelectFilesToAdd's tree and archives every item it lists.</summary>
+    ''' <summary>Picks a folder in the tree of File > New's Add dialog and archives every item it lists.</summary>
     Private Sub AddThroughTheDialog(ByVal zip As String, Optional ByVal password As String = Nothing)
-        Dim dialog As New SelectFilesToAdd(zip, True, "")
-        dialog.Show()
-        Settle()
-        Assert.True(dialog.ExpTree1.ExpandANode(Path.Combine(work, "src")))
-        Settle()
+        Dim main As frmMain = StartMain()
         Dim listed As New List(Of String)
-        For Each item As ListViewItem In dialog.lv1.Items
-            listed.Add(item.Text)
-            item.Selected = True
-        Next
+        Dim enabledAfterPassword As Boolean = True
+        OnFilePick(zip)
+        OnOpen(Of SelectFilesToAdd)(Sub(dialog)
+                                        Settle()
+                                        dialog.ExpTree1.ExpandANode(Path.Combine(work, "src"))
+                                        Settle()
+                                        For Each item As ListViewItem In dialog.lv1.Items
+                                            listed.Add(item.Text)
+                                            item.Selected = True
+                                        Next
+                                        If password IsNot Nothing Then
+                                            dialog.cbxPassword.Checked = True
+                                            OnOpen(Of frmSetPassword)(Sub(f)
+                                                                          f.txtPassword.Text = password
+                                                                          Click(f.btnOk)
+                                                                      End Sub)
+                                            Click(dialog.btnPassword)
+                                            enabledAfterPassword = dialog.Enabled
+                                        End If
+                                        Click(dialog.btnAdd)
+                                    End Sub)
+        main.menuNew.PerformClick()
         Assert.Equal({"docs", "a.txt", "b.log"}, listed)
-        If password IsNot Nothing Then
-            dialog.cbxPassword.Checked = True
-            OnOpen(Of frmSetPassword)(Sub(f)
-                                          f.txtPassword.Text = password
-                                          Click(f.btnOk)
-                                      End Sub)
-            Click(dialog.btnPassword)
-        End If
-        Click(dialog.btnAdd)
+        Assert.True(enabledAfterPassword)
+        Assert.True(main.Enabled)
+        main.Dispose()
     End Sub
 
     <Fact>
@@ -51,21 +59,34 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub ExtractGoesToTheFolderPickedInItsTree()
+    Public Sub ExtractGoesToTheFolderPickedInItsTreeOrMadeInIt()
         Run(Sub()
             Dim zip As String = MakeZip(work, "x.zip")
             Dim destination As String = Path.Combine(work, "out")
             Directory.CreateDirectory(destination)
-            ArchiverAttributes.ArchiveNameProperty = zip
-            Dim dialog As New ExtractForm(zip, New ArrayList, False)
-            dialog.Show()
-            Pump()
-            dialog.FolderTree.ExpandANode(destination)
-            Pump()
-            Assert.Equal(destination, dialog.cboPath.Text)
-            Click(dialog.bExtract)
-            Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
-            Assert.Equal("alpha", File.ReadAllText(Path.Combine(destination, "a.txt")))
+            Dim main As frmMain = StartMain()
+            main.OpenArchive(zip)
+            Dim picked As String = Nothing
+            OnOpen(Of ExtractForm)(Sub(dialog)
+                                       dialog.FolderTree.ExpandANode(destination)
+                                       Pump()
+                                       picked = dialog.cboPath.Text
+                                       ' New folder, cancelled, then asked again of the same dialog.
+                                       OnOpen(Of RenameDialog)(Sub(f) Click(f.btnCancel))
+                                       Click(dialog.btnNew)
+                                       OnOpen(Of RenameDialog)(Sub(f)
+                                                                   f.txtName.Text = "made"
+                                                                   Click(f.btnOk)
+                                                               End Sub)
+                                       Click(dialog.btnNew)
+                                       Click(dialog.bExtract)
+                                   End Sub)
+            main.menuExtract.PerformClick()
+            Assert.Equal(destination, picked)
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "made", "docs", "c.txt")))
+            Assert.Equal("alpha", File.ReadAllText(Path.Combine(destination, "made", "a.txt")))
+            Assert.True(main.Enabled)
+            main.Dispose()
             End Sub)
     End Sub
 

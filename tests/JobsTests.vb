@@ -340,17 +340,19 @@ Public Class JobsTests
     <Fact>
     Public Sub MultiExtractPutsEachArchiveIntoItsOwnFolder()
         Run(Sub()
-            Dim multi As New frmMultiExtract
-            multi.Show()
             Dim archives As String = Directory.CreateDirectory(Path.Combine(work, "archives")).FullName
             File.Copy(MakeZip(work, "one.zip"), Path.Combine(archives, "one.zip"))
             File.Copy(Path.Combine(work, "one.zip"), Path.Combine(archives, "two.zip"))
-            OnFolderPick(archives)
-            Click(multi.AddFoldersBtn)
-            multi.ExtractFileNameCheck.Checked = True
-            Click(multi.ExtractBtn)
+            OnOpen(Of frmMultiExtract)(Sub(multi)
+                                           OnFolderPick(archives)
+                                           Click(multi.AddFoldersBtn)
+                                           multi.ExtractFileNameCheck.Checked = True
+                                           Click(multi.ExtractBtn)
+                                       End Sub)
+            main.mnuMultiExtract.PerformClick()
             Assert.Equal("alpha", File.ReadAllText(Path.Combine(archives, "one", "a.txt")))
             Assert.Equal("charlie", File.ReadAllText(Path.Combine(archives, "two", "docs", "c.txt")))
+            Assert.True(main.Enabled)
             End Sub)
     End Sub
 
@@ -359,15 +361,21 @@ Public Class JobsTests
         Run(Sub()
             Dim jobFile As String = Path.Combine(work, "nightly.ezj")
             OnFilePick(jobFile)
-            OnOpen(Of frmJob)(Sub(f)
-                                  f.lstFiles.Items.Add(Path.Combine(work, "src") & "\*.*")
-                                  f.cboJobType.SelectedIndex = 1
-                                  f.txtStep3Folder.Text = Path.Combine(work, "out") & "\"
-                                  f.txtStep3ArchiveFileName.Text = "nightly.zip"
-                                  f.cboStep3FolderInfo.SelectedIndex = 1
-                                  f.JobData.ScheduleType = 1
-                                  f.JobData.Scheduled = True
-                                  Click(f.btnFinish)
+            ' Close, answered No, keeps the wizard open for the rest.
+            OnOpen(Of frmJob)(Sub(wizard)
+                                  OnMessage(result:=DialogResult.No)
+                                  Click(wizard.btnExit)
+                                  OnOpen(Function(f) f Is wizard,
+                                         Sub(f)
+                                             wizard.lstFiles.Items.Add(Path.Combine(work, "src") & "\*.*")
+                                             wizard.cboJobType.SelectedIndex = 1
+                                             wizard.txtStep3Folder.Text = Path.Combine(work, "out") & "\"
+                                             wizard.txtStep3ArchiveFileName.Text = "nightly.zip"
+                                             wizard.cboStep3FolderInfo.SelectedIndex = 1
+                                             wizard.JobData.ScheduleType = 1
+                                             wizard.JobData.Scheduled = True
+                                             Click(wizard.btnFinish)
+                                         End Sub)
                               End Sub)
             main.mnuCreate.PerformClick()
             Pump()
