@@ -87,7 +87,7 @@ Public Class ChooseButtonsDialog
     End Sub
 
     Private Sub lwVisible_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles lwVisible.LostFocus
-        btnRemove.Enabled = False
+
     End Sub
 
     Private Sub lwVisible_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles lwVisible.GotFocus
@@ -137,14 +137,14 @@ Public Class ChooseButtonsDialog
         ' Every button starts in lwVisible; those whose value under "ToolBar" is false are copied
         ' to lwInvisible here.
         For i = 0 To lwVisible.Items.Count - 1
-            If Not ini.GetKeyValue(lwVisible.Items(i).Text, "ToolBar") Then
+            If Not CBool(ini.GetKeyValue(lwVisible.Items(i).Text, "ToolBar")) Then
                 lwInvisible.Items.Add(lwVisible.Items(i).Clone)
             End If
         Next
         ' Walks backwards so RemoveAt does not shift unvisited items: removing index 2 moves index
         ' 3 down to 2, which an upward loop would skip.
         For i = lwVisible.Items.Count - 1 To 0 Step -1
-            If Not ini.GetKeyValue(lwVisible.Items(i).Text, "ToolBar") Then
+            If Not CBool(ini.GetKeyValue(lwVisible.Items(i).Text, "ToolBar")) Then
                 lwVisible.Items.RemoveAt(i)
             End If
         Next

@@ -102,8 +102,6 @@ Module ConfigExe
                         form.lwFiles.Columns.Insert(realcol, form.clnPath)
                         Exit Select
                 End Select
-                ' The removal branch does not set this flag.
-                form.updateArchiveList = True
             Else
                 ' The flag is cleared first, so the loop also subtracts this column, and the +1
                 ' below offsets it. Example: col 4 with only column 2 off ends at 2 and removes
@@ -119,6 +117,7 @@ Module ConfigExe
                 End While
                 form.lwFiles.Columns.RemoveAt(col + 1)
             End If
+            form.updateArchiveList = True
         End Sub
     End Class
     ' Set Tray Visible

@@ -121,6 +121,10 @@ Module ModuleGUI
     Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
       ' A sortType other than 0, 1 or 2 leaves -1.
       Dim iComp As Integer = -1
+      ' The "..." row, known by its own name, returns before the Descending negation, so it comes
+      ' first in every mode and order.
+      If CType(x, ListViewItem).Text = "..." Then Return -1
+      If CType(y, ListViewItem).Text = "..." Then Return 1
 
       Select Case sortType
         'Text sort
@@ -131,10 +135,6 @@ Module ModuleGUI
           ElseIf CType(y, ListViewItem).SubItems.Count <= col Then
             iComp = 1
           Else
-            ' A "..." entry, on either side, returns before the Descending negation, so it comes
-            ' first in either order.
-            If CType(x, ListViewItem).SubItems.Item(col).Text = "..." Then Return -1
-            If CType(y, ListViewItem).SubItems.Item(col).Text = "..." Then Return 1
             iComp = String.Compare(CType(x, ListViewItem).SubItems.Item(col).Text, CType(y, ListViewItem).SubItems.Item(col).Text)
           End If
           ''Integer sort
@@ -144,8 +144,9 @@ Module ModuleGUI
             Return -1
           End If
           Try
-            Dim iX As Integer = Int32.Parse(CType(x, ListViewItem).SubItems.Item(col).Text)
-            Dim iY As Integer = Int32.Parse(CType(y, ListViewItem).SubItems.Item(col).Text)
+            ' A ratio such as "48%" is read as its number.
+            Dim iX As Integer = Int32.Parse(CType(x, ListViewItem).SubItems.Item(col).Text.TrimEnd("%"c))
+            Dim iY As Integer = Int32.Parse(CType(y, ListViewItem).SubItems.Item(col).Text.TrimEnd("%"c))
             If iX > iY Then
               iComp = 1
             ElseIf iX < iY Then

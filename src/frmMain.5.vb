@@ -226,7 +226,8 @@ Partial Public Class frmMain
         '1) If the user modified the history length, then the number of history items
         '   in the stack is likely to be inconsistent with the configuration.
         '2) The code avoids inserting duplicates already in the history.
-
+        ' This session's archives are saved first, so the reload keeps them.
+        Me.SaveHistory()
         Me.btnHistory.DropDownMenu.MenuItems.Clear()
         Me.menuHistory.MenuItems.Clear()
         Me.history.Clear()
@@ -392,10 +393,10 @@ Partial Public Class frmMain
     Private Sub lwFiles_ColumnClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lwFiles.ColumnClick
         Dim set_Numeric As Int32 = 0
 
-        ' GetColumnCount's result picks the comparison mode: 2, 3 and 5 give mode 1, 1 gives mode
+        ' GetColumnCount's result picks the comparison mode: 2, 3 and 4 give mode 1, 1 gives mode
         ' 2, and anything else stays 0.
         Select Case GetColumnCount(e.Column)
-            Case 2, 3, 5 'Useful to have size, ratio, packed in one group: size comparer
+            Case 2, 3, 4 'Useful to have size, ratio, packed in one group: size comparer
                 set_Numeric = 1
 
             Case 1

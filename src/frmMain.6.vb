@@ -39,7 +39,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub menuSortRatio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSortRatio.Click
-        lwFiles.ListViewItemSorter = New ListItemSorter(4, GetSort(), 0)
+        lwFiles.ListViewItemSorter = New ListItemSorter(4, GetSort(), 1)
         lwFiles.Sort()
         menuSortRatio.Checked = True
         priorSort.Checked = False

@@ -159,24 +159,58 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub ConfigurationReachesTheListColumnsAndTheSettingsFile()
+    Public Sub ConfigurationReachesTheListColumnsToolbarAndSettingsFileAndKeepsTheHistory()
         Run(Sub()
             File.Delete(IniSettings.iniFilePath)
             Dim main As frmMain = StartMain()
+            Dim zip As String = MakeZip(work, "conf.zip")
+            main.OpenArchive(zip)
             Assert.DoesNotContain(main.clnCrc, main.lwFiles.Columns.Cast(Of ColumnHeader)())
-            OnOpen(Of frmProperties)(Sub(f)
-                                         f.chkCrc.Checked = True
-                                         f.chkGrid.Checked = False
-                                         Click(f.btnOK)
-                                     End Sub)
-            main.menuConfiguration.PerformClick()
-            Pump()
+            Dim configure As Action(Of Action(Of frmProperties)) = Sub(choose)
+                                                                       OnOpen(Of frmProperties)(Sub(f)
+                                                                                                    choose(f)
+                                                                                                    Click(f.btnOK)
+                                                                                                End Sub)
+                                                                       main.menuConfiguration.PerformClick()
+                                                                       Pump()
+                                                                   End Sub
+            ' A button moves as the user moves it: the list is clicked, then the button.
+            Dim move As Action(Of ListView, String, Button) = Sub(list, name, button)
+                                                                  list.Focus()
+                                                                  list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = name).Selected = True
+                                                                  button.Focus()
+                                                                  If button.Enabled Then Click(button)
+                                                              End Sub
+            configure(Sub(f)
+                          f.chkCrc.Checked = True
+                          f.chkGrid.Checked = False
+                          OnOpen(Of ChooseButtonsDialog)(Sub(b)
+                                                             move(b.lwInvisible, "New", b.btnAdd)
+                                                             move(b.lwVisible, "Mail", b.btnRemove)
+                                                             Click(b.btnClose)
+                                                         End Sub)
+                          Click(f.btnToolbar)
+                      End Sub)
             Assert.Contains(main.clnCrc, main.lwFiles.Columns.Cast(Of ColumnHeader)())
             Assert.False(main.lwFiles.GridLines)
+            Assert.True(main.btnNew.Visible)
+            Assert.False(main.btnMail.Visible)
+            Assert.Equal({zip}, main.menuHistory.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text))
+            ' A removed column takes its cells with it.
+            configure(Sub(f) f.chkModified.Checked = False)
+            Dim a As ListViewItem = main.lwFiles.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "a.txt")
+            Assert.Equal("5", a.SubItems(main.lwFiles.Columns.IndexOf(main.clnSize)).Text)
             Dim ini As New IniFile(IniSettings.iniFilePath, False)
             Assert.Equal("True", ini.GetKeyValue("CRC", "Columns"))
             Assert.Equal("False", ini.GetKeyValue("Grid", "General"))
+            main.menuExit.PerformClick()
+            main = StartMain()
+            main.OpenArchive(zip)
+            Assert.True(main.btnNew.Visible)
+            Assert.False(main.btnMail.Visible)
             main.Dispose()
+            ' The other tests start from the default settings.
+            File.Delete(IniSettings.iniFilePath)
             End Sub)
     End Sub
 

@@ -233,6 +233,13 @@ Public Class JobsTests
     <Fact>
     Public Sub SortingByAColumnFromTheMenuAndTheHeader()
         Run(Sub()
+            ' Ratios 99%, 27%, 4% and -29% in docs, whose "..." row stays on top.
+            File.WriteAllText(Path.Combine(work, "src", "docs", "l.txt"), New String("l"c, 2000))
+            File.WriteAllText(Path.Combine(work, "src", "docs", "m.txt"), "the quick brown fox jumps over the lazy dog, the quick brown fox")
+            Dim bytes(1099) As Byte
+            Call New Random(1).NextBytes(bytes)
+            Array.Clear(bytes, 1000, 100)
+            File.WriteAllBytes(Path.Combine(work, "src", "docs", "r.bin"), bytes)
             main.OpenArchive(MakeZip(work, "sort.zip"))
             main.menuSortSize.PerformClick()
             Assert.Equal("docs,a.txt,b.log", Listed())
@@ -240,6 +247,14 @@ Public Class JobsTests
             Assert.Equal("docs,b.log,a.txt", Listed())
             CallPrivate(main, "lwFiles_ColumnClick1", main.lwFiles, New ColumnClickEventArgs(0))
             Assert.Equal("a.txt,b.log,docs", Listed())
+            Press(Keys.Enter, "docs")
+            CallPrivate(main, "lwFiles_ColumnClick1", main.lwFiles, New ColumnClickEventArgs(4))
+            CallPrivate(main, "lwFiles_ColumnClick1", main.lwFiles, New ColumnClickEventArgs(4))
+            Assert.Equal("...,l.txt,m.txt,r.bin,c.txt", Listed())
+            main.menuSortRatio.PerformClick()
+            Assert.Equal("...,l.txt,m.txt,r.bin,c.txt", Listed())
+            main.menuSortPath.PerformClick()
+            Assert.Equal("...", main.lwFiles.Items(0).Text)
             End Sub)
     End Sub
 
