@@ -45,14 +45,13 @@ Public Class Registers
                     MsgBox("Such directory already exists", MsgBoxStyle.Information, "Adding to favorite")
                     Return False
                 End If
+                ' Str adds a leading space, so names look like "WIZDIR 3". Skipping 7 characters
+                ' leaves "3"; the next name is one above the highest of all, "WIZDIR 4".
+                Dim temp As String = RegisterNameValues(j).Substring(7)
+                If Int(temp) > i Then
+                    i = Int(temp)
+                End If
             Next j
-            ' Str adds a leading space, so names look like "WIZDIR 3". Skipping 7 characters
-            ' leaves "3", and the next name is "WIZDIR 4". Only the last name in GetValueNames
-            ' order is read.
-            Dim temp As String = RegisterNameValues(RegisterNameValues.Length - 1).Substring(7)
-            If Int(temp) > i Then
-                i = Int(temp)
-            End If
         Else
             i = 0
         End If

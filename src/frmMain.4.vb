@@ -572,12 +572,13 @@ Partial Public Class frmMain
 
     Private Sub rd_RenameArchive(ByVal newName As String) Handles rd.RenameArchive
         Dim newPath As String = IO.Path.GetDirectoryName(GetPath(Archive.HostedFullName))
+        Dim extension As String = IO.Path.GetExtension(GetPath(Archive.HostedFullName))
         ' A directory that already ends in "\", such as a drive root, gets no second separator.
-        ' For example, "C:\data" and "backup" give "C:\data\backup.zip".
+        ' The archive keeps its extension: "C:\data\a.tar" and "backup" give "C:\data\backup.tar".
         If newPath.Chars(newPath.Length - 1) <> "\" Then
-            newPath = newPath & "\" & newName & ".zip"
+            newPath = newPath & "\" & newName & extension
         Else
-            newPath = newPath & newName & ".zip"
+            newPath = newPath & newName & extension
         End If
         ArchiveManager.RenameArchive(GetPath(Archive.HostedFullName), newPath)
         ' The archive is closed and opened again at the new path, so the listing, menus and

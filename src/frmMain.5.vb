@@ -362,7 +362,7 @@ Partial Public Class frmMain
 
     Private Sub menuRename_Click(ByVal sender As Object, ByVal e As EventArgs) Handles menuRename.Click
         rd = New RenameDialog()
-        rd.txtName.Text = Archive.Name
+        rd.txtName.Text = IO.Path.GetFileNameWithoutExtension(Archive.Name)
         rd.ShowDialog()
     End Sub
 

@@ -77,9 +77,9 @@ Partial Public Class frmMain
         If FldBrowser.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             If System.IO.File.Exists(FldBrowser.SelectedPath & "\" & Me.Archive.Name) Then
                 If MsgBox("A file with the name " & Me.Archive.Name & " already exists." & Chr(10) & "Overwrite?", MsgBoxStyle.YesNo, "Copy Archive") = MsgBoxResult.Yes Then
-                    ' Option Compare Text makes this path comparison case-insensitive. Copying
-                    ' onto itself does nothing, so the source is never deleted.
-                    If FldBrowser.SelectedPath & "\" & Me.Archive.Name = ArchiveModule.GetPath(Me.Archive.HostedFullName) Then
+                    ' Option Compare Text makes this comparison of full paths case-insensitive.
+                    ' Copying onto itself does nothing, so the source is never deleted.
+                    If Path.GetFullPath(FldBrowser.SelectedPath & "\" & Me.Archive.Name) = Path.GetFullPath(ArchiveModule.GetPath(Me.Archive.HostedFullName)) Then
                     Else
                         System.IO.File.Delete(FldBrowser.SelectedPath & "\" & Me.Archive.Name)
                         ArchiveManager.CopyArchive(ArchiveModule.GetPath(Me.Archive.HostedFullName), FldBrowser.SelectedPath & "\" & Me.Archive.Name, False)
@@ -103,8 +103,8 @@ Partial Public Class frmMain
             If System.IO.File.Exists(destFile) Then
                 If MsgBox("A file with the name " & destFile & " already exists." & Chr(10) & "Overwrite?", MsgBoxStyle.YesNo, "Move Archive") = MsgBoxResult.Yes Then
                     ' Moving onto itself does nothing, so the archive is never deleted; the
-                    ' comparison is case-insensitive.
-                    If destFile = ArchiveModule.GetPath(Me.Archive.HostedFullName) Then
+                    ' comparison of full paths is case-insensitive.
+                    If Path.GetFullPath(destFile) = Path.GetFullPath(ArchiveModule.GetPath(Me.Archive.HostedFullName)) Then
                     Else
                         System.IO.File.Delete(destFile)
                         If ArchiveManager.MoveArchive(ArchiveModule.GetPath(Me.Archive.HostedFullName), FldBrowser.SelectedPath & "\" & Path.GetFileName(ArchiveModule.GetPath(Me.Archive.HostedFullName))) Then

@@ -131,7 +131,7 @@ Public Class frmMultiExtract
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtExtractDir.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtractBtn.Click

@@ -185,21 +185,27 @@ Public Class JobsTests
     <Fact>
     Public Sub RenameAndDeleteTheOpenArchive()
         Run(Sub()
-            main.OpenArchive(MakeZip(work, "old.zip"))
-            OnOpen(Of RenameDialog)(Sub(f)
-                                        f.txtName.Text = "renamed"
-                                        Click(f.btnOk)
-                                    End Sub)
-            main.menuRename.PerformClick()
-            Pump()
-            Assert.True(File.Exists(Path.Combine(work, "renamed.zip")))
-            Assert.False(File.Exists(Path.Combine(work, "old.zip")))
-            Assert.Equal("docs,a.txt,b.log", Listed())
+            ' The name offered and the new name leave out the extension, which the archive keeps.
+            For Each extension As String In {".zip", ".tar"}
+                main.OpenArchive(MakeZip(work, "old" & extension))
+                Dim offered As String = Nothing
+                OnOpen(Of RenameDialog)(Sub(f)
+                                            offered = f.txtName.Text
+                                            f.txtName.Text = "renamed"
+                                            Click(f.btnOk)
+                                        End Sub)
+                main.menuRename.PerformClick()
+                Pump()
+                Assert.Equal("old", offered)
+                Assert.True(File.Exists(Path.Combine(work, "renamed" & extension)))
+                Assert.False(File.Exists(Path.Combine(work, "old" & extension)))
+                Assert.Equal("docs,a.txt,b.log", Listed())
+            Next
             OnMessage()
             OnMessage()
             main.menuDelar.PerformClick()
             Pump()
-            Assert.False(File.Exists(Path.Combine(work, "renamed.zip")))
+            Assert.False(File.Exists(Path.Combine(work, "renamed.tar")))
             Assert.False(main.menuClose.Enabled)
             End Sub)
     End Sub
@@ -223,6 +229,14 @@ Public Class JobsTests
             Assert.False(File.Exists(zip))
             Assert.True(File.Exists(Path.Combine(moved, "managed.zip")))
             Assert.Equal(moved & "\managed.zip", ArchiverAttributes.ArchiveNameProperty)
+            ' Onto the folder that holds it, with Yes to overwrite, the archive stays.
+            For Each item As MenuItem In {main.menuCopy, main.menuMove}
+                OnFolderPick(moved)
+                OnMessage(result:=DialogResult.Yes)
+                item.PerformClick()
+                Pump()
+                Assert.True(File.Exists(Path.Combine(moved, "managed.zip")))
+            Next
             OnFolderPick(work)
             main.menuShortcut.PerformClick()
             Pump()
@@ -288,13 +302,17 @@ Public Class JobsTests
             Dim favourite As String = Path.Combine(work, "fav")
             Directory.CreateDirectory(favourite)
             File.Copy(MakeZip(work, "f.zip"), Path.Combine(favourite, "f.zip"))
+            Dim empties As String() = {Directory.CreateDirectory(Path.Combine(work, "fav2")).FullName, Directory.CreateDirectory(Path.Combine(work, "fav3")).FullName}
             ' The favourites' Options dialog adds the folder picked in its folder browser.
             Dim options As New WinZipOptionsForm
             options.ShowFavorites()
             options.Show()
-            OnFolderPick(favourite)
-            Click(options.btnAdd)
+            For Each folder As String In {favourite}.Concat(empties)
+                OnFolderPick(folder)
+                Click(options.btnAdd)
+            Next
             Try
+                Assert.Subset(New HashSet(Of String)(options.GetFavorites()), New HashSet(Of String)({favourite}.Concat(empties)))
                 MainModule.mainForm = main
                 OnOpen(Of frmFavourites)(Sub(f)
                                              Assert.Equal({"f.zip"}, f.lvFavorites.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
@@ -309,7 +327,9 @@ Public Class JobsTests
                 Assert.DoesNotContain(favourite, options.GetFavorites())
             Finally
                 options.Close()
-                Call New Registers().DeleteFavorite(favourite)
+                For Each folder As String In {favourite}.Concat(empties)
+                    Call New Registers().DeleteFavorite(folder)
+                Next
             End Try
             End Sub)
     End Sub
@@ -368,6 +388,17 @@ Public Class JobsTests
             Assert.Equal("alpha", File.ReadAllText(Path.Combine(archives, "one", "a.txt")))
             Assert.Equal("charlie", File.ReadAllText(Path.Combine(archives, "two", "docs", "c.txt")))
             Assert.True(main.Enabled)
+            ' Or all into the folder picked with "...".
+            Dim picked As String = Directory.CreateDirectory(Path.Combine(work, "picked")).FullName
+            OnOpen(Of frmMultiExtract)(Sub(multi)
+                                           OnFolderPick(picked)
+                                           Click(multi.Button6)
+                                           OnFolderPick(archives)
+                                           Click(multi.AddFoldersBtn)
+                                           Click(multi.ExtractBtn)
+                                       End Sub)
+            main.mnuMultiExtract.PerformClick()
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(picked, "docs", "c.txt")))
             End Sub)
     End Sub
 
