@@ -64,7 +64,9 @@ Public Class ExtractForm
             SaveRecentFoldersList(recentFolders)
 
             Try
-                frmExtract = New ExtractWithProgressForm("Extracting", ArchiverAttributes.ArchiveNameProperty, cboPath.Text)
+                frmExtract = New ExtractWithProgressForm("Extracting", archivePath, cboPath.Text)
+                ' Ticked, existing files are replaced without the question.
+                If cbOverwrite.Checked Then frmExtract.OverwriteMode = frmExtractQuestion.ResultEnum.YesForAll
 
                 If frmExtract.OpenZipFile() Then
                     frmExtract.Show()

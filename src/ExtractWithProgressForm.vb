@@ -26,7 +26,7 @@ Public Class ExtractWithProgressForm : Inherits ProgressForm
     ''' Starts as Yes, so the first existing file still raises the question. Only YesForAll and
     ''' NoForAll stop later questions.
     ''' </summary>
-    Private OverwriteMode As frmExtractQuestion.ResultEnum = frmExtractQuestion.ResultEnum.Yes
+    Friend OverwriteMode As frmExtractQuestion.ResultEnum = frmExtractQuestion.ResultEnum.Yes
 
     Sub New(ByVal _process As String, ByVal _archiveName As String, ByVal _destinationFolder As String)
         MyBase.New(_process)

@@ -36,6 +36,8 @@ Public Class PrintFile
 
     currentY = 60
     count = 0
+    ' Mono's printer Graphics draws in points (1/72 inch), .NET's in hundredths of an inch.
+    If Type.GetType("Mono.Runtime") IsNot Nothing Then ev.Graphics.ScaleTransform(0.72F, 0.72F)
     PrintPageMask(ev)
     Try
       ' Printing resumes at the first file not yet printed. currentY holds 60 here and serves as

@@ -15,7 +15,7 @@ Public Class frmInfo
 		' FileInfo.Length throws FileNotFoundException if the archive file is missing.
 		txtCompressed.Text = f.Length.ToString + " bytes"
 		If GetArchiveType(file) = ArchiveTypeEnum.Zip Then
-			txtEncrypted.Text = CStr(16384)
+			txtEncrypted.Text = If(Array.Exists(file.GetFiles(True), AddressOf IsEncrypted), "Yes", "No")
 		Else
 			txtEncrypted.Text = "N/A"
 		End If

@@ -91,14 +91,25 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub TheOverwriteAnswersDecideWhatIsReplaced()
+    Public Sub ExistingFilesAreReplacedWhenTheBoxIsTickedOrAsAnswered()
         Run(Sub()
             Dim zip As String = MakeZip(work, "o.zip")
             Dim destination As String = Path.Combine(work, "o")
             Directory.CreateDirectory(Path.Combine(destination, "docs"))
-            File.WriteAllText(Path.Combine(destination, "a.txt"), "old a")
-            File.WriteAllText(Path.Combine(destination, "b.log"), "old b")
-            File.WriteAllText(Path.Combine(destination, "docs", "c.txt"), "old c")
+            Dim main As frmMain = StartMain()
+            main.OpenArchive(zip)
+            Dim extract As Action(Of Boolean) = Sub(overwrite)
+                                                    For Each name As String In {"a.txt", "b.log", Path.Combine("docs", "c.txt")}
+                                                        File.WriteAllText(Path.Combine(destination, name), "old")
+                                                    Next
+                                                    OnOpen(Of ExtractForm)(Sub(f)
+                                                                               f.cboPath.Text = destination
+                                                                               f.cbOverwrite.Checked = overwrite
+                                                                               Click(f.bExtract)
+                                                                           End Sub)
+                                                    main.menuExtract.PerformClick()
+                                                End Sub
+            ' Unticked, each existing file brings the question until it is answered for all.
             Dim asked As New List(Of String)
             Dim answers As New Queue(Of frmExtractQuestion.ResultEnum)({frmExtractQuestion.ResultEnum.No, frmExtractQuestion.ResultEnum.YesForAll})
             For i As Integer = 1 To 2
@@ -108,15 +119,17 @@ Public Class DialogTests
                                                   Click(If(answer = frmExtractQuestion.ResultEnum.No, f.btnNo, f.btnYesForAll))
                                               End Sub)
             Next
-            Dim extract As New ExtractWithProgressForm("Extracting", zip, destination)
-            extract.OpenZipFile()
-            extract.FillAllItems()
-            extract.Show()
-            extract.UnzipFiles()
-            Assert.Equal(2, asked.Count)
-            Assert.Equal("old a", File.ReadAllText(Path.Combine(destination, "a.txt")))
+            extract(False)
+            Assert.Equal({"a.txt", "b.log"}, asked)
+            Assert.Equal("old", File.ReadAllText(Path.Combine(destination, "a.txt")))
             Assert.Equal("bravo", File.ReadAllText(Path.Combine(destination, "b.log")))
             Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
+            ' Ticked, they are replaced without it.
+            extract(True)
+            Assert.Equal(2, asked.Count)
+            Assert.Equal("alpha", File.ReadAllText(Path.Combine(destination, "a.txt")))
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(destination, "docs", "c.txt")))
+            main.Dispose()
             End Sub)
     End Sub
 
@@ -153,7 +166,11 @@ Public Class DialogTests
                           End Sub).Dispose()
             Assert.Equal("\b.log", Entries(zip))
 
-            DeleteIn(zip, Sub(f) Assert.True(f.rbAll.Checked)).Dispose()
+            ' The filter's own "*.*" stands for every file.
+            DeleteIn(zip, Sub(f)
+                              Assert.True(f.rbAll.Checked)
+                              f.rbFilter.Checked = True
+                          End Sub).Dispose()
             Assert.Equal("", Entries(zip))
             End Sub)
     End Sub

@@ -101,10 +101,14 @@ Public Class JobsTests
     End Sub
 
     <Fact>
-    Public Sub ExtractByFilterTakesOnlyThoseTypes()
+    Public Sub ExtractByFilterTakesOnlyThoseTypesOfTheOpenArchiveAfterAJob()
         Run(Sub()
             Dim zip As String = MakeZip(work, "filter.zip")
             main.OpenArchive(zip)
+            Dim job As New frmMain.JobDataStruct(Path.Combine(work, "logs.ezj"))
+            job.Files = {Path.Combine(work, "src", "b.log")}
+            job.ArchiveFolder = work
+            main.RunJob(job)
             OnOpen(Of ExtractForm)(Sub(f)
                                        f.cboPath.Text = Path.Combine(work, "txt")
                                        f.rbByFilter.Checked = True
@@ -145,15 +149,22 @@ Public Class JobsTests
             Pump()
             Assert.Equal("made by a test" & vbLf, CType(ArchiveModule.OpenArchiveFile(zip), Xceed.Zip.ZipArchive).Comment)
             Dim info As frmInfo = Nothing
-            OnOpen(Of frmInfo)(Sub(f)
-                                   info = f
-                                   Assert.Equal("c.zip", f.txtFileName.Text)
-                                   Assert.Equal(New FileInfo(zip).Length & " bytes", f.txtCompressed.Text)
-                                   f.Close()
-                               End Sub)
-            main.menuProperties.PerformClick()
-            Pump()
-            Assert.NotNull(info)
+            Dim showInfo As Action = Sub()
+                                         OnOpen(Of frmInfo)(Sub(f)
+                                                                info = f
+                                                                f.Close()
+                                                            End Sub)
+                                         main.menuProperties.PerformClick()
+                                         Pump()
+                                     End Sub
+            showInfo()
+            Assert.Equal("c.zip", info.txtFileName.Text)
+            Assert.Equal(New FileInfo(zip).Length & " bytes", info.txtCompressed.Text)
+            Assert.Equal("No", info.txtEncrypted.Text)
+            ArchiverAttributes.PasswordProperty = "pw"
+            main.OpenArchive(MakeZip(work, "secret.zip"))
+            showInfo()
+            Assert.Equal("Yes", info.txtEncrypted.Text)
             End Sub)
     End Sub
 
@@ -162,8 +173,16 @@ Public Class JobsTests
     Public Sub PrintSendsTheArchivesListingToThePrinter()
         Dim pdfs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim before As Date = Date.UtcNow.AddSeconds(-1)
+        ' Two pages: 70 entries, f01.txt to f70.txt, of 1001 to 1070 bytes.
+        Dim many As String = Directory.CreateDirectory(Path.Combine(work, "many")).FullName
+        For i As Integer = 1 To 70
+            File.WriteAllText(Path.Combine(many, "f" & i.ToString("00") & ".txt"), New String("x"c, 1000 + i))
+        Next
         Run(Sub()
-            main.OpenArchive(MakeZip(work, "printed.zip"))
+            Dim attributes As New ArchiverAttributes
+            attributes.SetAttributes(6, 8, 0, Path.Combine(work, "printed.zip"), New ArrayList From {many & "\*.*"}, True, 0, False)
+            Call New ArchiverWithProgressForm("Archiving ", attributes).ArchivateOrUpdate()
+            main.OpenArchive(Path.Combine(work, "printed.zip"))
             main.menuPrint.PerformClick()
             End Sub)
         ' The printer writes its PDF file a while after the job is handed to it.
@@ -179,7 +198,12 @@ Public Class JobsTests
             Threading.Thread.Sleep(100)
         Next
         Assert.Contains("printed.zip", printed)
-        Assert.Contains("c.txt", printed)
+        Assert.Contains("Ratio", printed)
+        Assert.Matches("Page\s+2", printed)
+        For i As Integer = 1 To 70
+            Assert.Contains("f" & i.ToString("00") & ".txt", printed)
+            Assert.Contains((1000 + i).ToString(), printed)
+        Next
     End Sub
 
     <Fact>
