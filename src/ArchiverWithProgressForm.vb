@@ -254,6 +254,9 @@ Partial Public Class ArchiverWithProgressForm
                     RelativePath = Name
                     If RelativePath.Length >= 4 AndAlso RelativePath.Substring(RelativePath.Length - 4) = "\*.*" Then
                         RelativePath = RelativePath.Substring(0, RelativePath.Length - 4)
+                    ElseIf Not IsDirectory(Name) Then
+                        ' A file goes into the folder that holds it.
+                        RelativePath = Path.GetDirectoryName(Name)
                     End If
                 End If
                 Dim j As Integer

@@ -184,12 +184,11 @@ Public Class frmJob
                 JobData.FiltersInclude(i) = CStr(frm.lstInclude.Items(i))
             Next
 
-            If (frm.lstExclude.Items.Count > 0) Then
-                ReDim JobData.FiltersExclude(frm.lstExclude.Items.Count - 1)
-                For i = 0 To frm.lstExclude.Items.Count - 1
-                    JobData.FiltersExclude(i) = CStr(frm.lstExclude.Items(i))
-                Next
-            End If
+            ' An empty exclude list clears the job's, as the include list's copy does.
+            ReDim JobData.FiltersExclude(frm.lstExclude.Items.Count - 1)
+            For i = 0 To frm.lstExclude.Items.Count - 1
+                JobData.FiltersExclude(i) = CStr(frm.lstExclude.Items(i))
+            Next
 
         End If
     End Sub

@@ -283,11 +283,11 @@ Partial Public Class frmMain
                     If FileNameDT.Second < 10 Then FileAppend &= "0"
                     FileAppend &= FileNameDT.Second.ToString
                 Case JobDataStruct.FileAppendType.aDateTimeShort
-                    ' Follows the current culture's short date and time formats. Colons are
-                    ' replaced because file names cannot contain them.
+                    ' Follows the current culture's short date and time formats. Colons and
+                    ' slashes are replaced because file names cannot contain them.
                     FileAppend &= FileNameDT.Date.ToShortDateString & " "
                     FileAppend &= FileNameDT.ToShortTimeString
-                    FileAppend = FileAppend.Replace(":", "-")
+                    FileAppend = FileAppend.Replace(":", "-").Replace("/", "-")
                 Case JobDataStruct.FileAppendType.aWeekDayName
                     ' Uses the enum name, not the culture's day name, so the suffix is an English
                     ' three-letter abbreviation such as "Mon".
@@ -395,10 +395,9 @@ Partial Public Class frmMain
                     ElseIf .FolderInfo = JobDataStruct.PathOrigin.oNone Then
                         RelativePath = ""
                     ElseIf .FolderInfo = JobDataStruct.PathOrigin.oSource Then
-                        RelativePath = ArchiveFiles(i)
-                        If RelativePath.Length >= 4 AndAlso RelativePath.Substring(RelativePath.Length - 4) = "\*.*" Then
-                            RelativePath = RelativePath.Substring(0, RelativePath.Length - 4)
-                        End If
+                        ' The folder that holds the file, where ArchiverWithProgressForm stores it,
+                        ' named as the archive names it: "/A/B/f.txt" gives "\A\B".
+                        RelativePath = Path.GetDirectoryName(ArchiveFiles(i)).Replace("/", "\")
                     End If
 
                     'the pattern of the resulting path is X:\A\B\C\file.ext
@@ -662,7 +661,7 @@ Partial Public Class frmMain
                 ' Jobs run one after another after the scan, with ShowMsg False so an FTP error
                 ' shows no message box. Rescheduling counts from the start time just used.
                 Me.RunJob(RunJobs.Item(i), False)
-                Me.RescheduleJob(RunJobs.Item(i))
+                Me.RescheduleJob(RunJobs.Item(i), True)
                 ' If RunJob or RescheduleJob throws, the job is not re-added and stays off the
                 ' schedule until ResetJobsSchedules loads it again.
                 Me.scheduleJobs.Add(RunJobs.Item(i))
@@ -672,14 +671,14 @@ Partial Public Class frmMain
         Next i
     End Sub
 
-    Private Sub RescheduleJob(ByVal Job As JobDataStruct)
+    Private Sub RescheduleJob(ByVal Job As JobDataStruct, Optional ByVal justRun As Boolean = False)
         Dim NextRunTime As Date = New Date(0), dtNow As Date
         ' A zero start time means the job was never scheduled, so the next run is counted from
-        ' now. A start time that is due or past becomes the base for the next run. A start time
-        ' still in the future is left unchanged.
+        ' now. A start time that is due or past, or that a job has just been run for, becomes the
+        ' base for the next run. Any other start time still in the future is left unchanged.
         If Job.NextStartTime.Ticks = 0 Then
             dtNow = Date.Now
-        ElseIf Date.Compare(Date.Now, Job.NextStartTime) >= 0 Then
+        ElseIf justRun OrElse Date.Compare(Date.Now, Job.NextStartTime) >= 0 Then
             dtNow = Job.NextStartTime
         Else
             Return

@@ -178,6 +178,8 @@ Partial Public Class frmMain
             ArchiveFolder = Path.GetDirectoryName(FileName) & "\"
             Files = New String() {}
             FiltersInclude = New String() {"*.*"}
+            ' Job type 0, Normal, whose preset replaces the archive.
+            ReplaceArchive = True
             FTPServer = "" : FTPUploadFolder = "" : FTPUserID = "" : FTPPassword = ""
             FTPDefPort = True
             FTPPort = 21

@@ -432,11 +432,14 @@ Public Class JobsTests
             Dim jobFile As String = Path.Combine(work, "nightly.ezj")
             OnFilePick(jobFile)
             ' Close, answered No, keeps the wizard open for the rest.
+            Dim replaceShown As Boolean = False
             OnOpen(Of frmJob)(Sub(wizard)
                                   OnMessage(result:=DialogResult.No)
                                   Click(wizard.btnExit)
                                   OnOpen(Function(f) f Is wizard,
                                          Sub(f)
+                                             ' A new job's type, Normal, replaces the archive.
+                                             replaceShown = wizard.chkStep2Replace.Checked
                                              wizard.lstFiles.Items.Add(Path.Combine(work, "src") & "\*.*")
                                              wizard.cboJobType.SelectedIndex = 1
                                              wizard.txtStep3Folder.Text = Path.Combine(work, "out") & "\"
@@ -450,6 +453,7 @@ Public Class JobsTests
             main.mnuCreate.PerformClick()
             Pump()
             Dim job As frmMain.JobDataStruct = frmMain.JobDataStruct.Open(jobFile)
+            Assert.True(replaceShown)
             Assert.True(job.AddNewer)
             Assert.True(job.NextStartTime > Date.Now)
             Assert.Contains(jobFile, File.ReadAllLines(Path.Combine(Application.StartupPath, "schedule.dat")))
@@ -482,6 +486,38 @@ Public Class JobsTests
             Xceed.Zip.QuickZip.Unzip(archive, Path.Combine(work, "check"), "", True, True, True)
             Assert.Equal("newer", File.ReadAllText(Path.Combine(work, "check", "a.txt")))
             Assert.Equal(before, ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), "docs\c.txt").LastWriteDateTime)
+
+            ' Full folder information: a file goes into the folder that holds it, a folder's files
+            ' below it, and a second run finds the file's entry.
+            job.FolderInfo = frmMain.JobDataStruct.PathOrigin.oSource
+            job.ArchiveName = "full.zip"
+            job.Files = {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs") & "\*.*"}
+            archive = main.RunJob(job)
+            Dim full As String = Path.Combine(work, "src").Replace("/", "\")
+            Assert.Equal(full & "\a.txt," & full & "\docs\c.txt", Entries(archive))
+            before = ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), full.Substring(1) & "\a.txt").LastWriteDateTime
+            File.SetLastWriteTime(Path.Combine(work, "src", "a.txt"), Date.Now.AddDays(-2))
+            main.RunJob(job)
+            Assert.Equal(before, ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(archive), full.Substring(1) & "\a.txt").LastWriteDateTime)
+            ' The date-and-time suffix makes a name that a file can have.
+            job.FileNameAppend = frmMain.JobDataStruct.FileAppendType.aDateTimeShort
+            Assert.True(File.Exists(main.RunJob(job)))
+
+            ' Edit > Filters: removing every exclude filter is kept.
+            job.Save()
+            OnFilePick(jobFile)
+            OnOpen(Of frmJob)(Sub(f)
+                                  OnOpen(Of frmJobFilesFilters)(Sub(filters)
+                                                                    filters.lstExclude.SelectedIndex = 0
+                                                                    Click(filters.btnExcludeRemove)
+                                                                    Click(filters.btnOK)
+                                                                End Sub)
+                                  Click(f.btnFilters)
+                                  Click(f.btnFinish)
+                              End Sub)
+            main.mnuEdit.PerformClick()
+            Pump()
+            Assert.Empty(frmMain.JobDataStruct.Open(jobFile).FiltersExclude)
             End Sub)
     End Sub
 
@@ -491,12 +527,21 @@ Public Class JobsTests
             Dim job As New frmMain.JobDataStruct(Path.Combine(work, "soon.ezj"))
             job.Files = {Path.Combine(work, "src", "a.txt")}
             job.ArchiveFolder = Path.Combine(work, "scheduled") & "\"
+            job.Scheduled = True
+            job.ScheduleType = frmMain.JobDataStruct.ScheduleTypeEnum.sDaily
+            job.ScheduleTime = 20
             job.Save()
-            job.NextStartTime = Date.Now.AddSeconds(1)
+            Dim start As Date = Date.Now.AddSeconds(1)
+            job.NextStartTime = start
             Dim scheduled As ArrayList = CType(main.GetType().GetField("scheduleJobs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), ArrayList)
             scheduled.Add(job)
             CallPrivate(main, "timerSchedule_Tick", main.timerSchedule, EventArgs.Empty)
             Assert.Equal("\a.txt", Entries(Path.Combine(work, "scheduled", "soon.zip")))
+            ' It runs once, and next on the following day at its time, 10:00.
+            Assert.InRange(job.NextStartTime, start.Date.AddDays(1).AddHours(10), start.Date.AddDays(1).AddHours(10).AddSeconds(1))
+            File.Delete(Path.Combine(work, "scheduled", "soon.zip"))
+            CallPrivate(main, "timerSchedule_Tick", main.timerSchedule, EventArgs.Empty)
+            Assert.False(File.Exists(Path.Combine(work, "scheduled", "soon.zip")))
             End Sub)
     End Sub
 
