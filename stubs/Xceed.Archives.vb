@@ -122,6 +122,11 @@ Namespace Xceed.FileSystem
             Return info.Length & "/" & info.LastWriteTimeUtc.Ticks & "/" & Parts().Count
         End Function
 
+        ''' <summary>Drops what was read, so the next read of the archive reads the file again.</summary>
+        Public Sub Forget()
+            stamp = Nothing
+        End Sub
+
         ''' <summary>Reads the entries again when the file changed and no update is pending.</summary>
         Public Sub Load()
             If UpdateDepth > 0 AndAlso stamp IsNot Nothing Then Return
@@ -498,7 +503,7 @@ Namespace Xceed.FileSystem
             End Get
         End Property
         Protected Overrides Sub DoRefresh(ByVal session As FileSystemEventsSession)
-            Store.Load()
+            Store.Forget()
         End Sub
         Protected Overrides ReadOnly Property DoRootFolder() As AbstractFolder
             Get
@@ -522,7 +527,7 @@ Namespace Xceed.FileSystem
         End Function
     End Class
 
-    ''' <summary>A folder inside an archive; the name "" is the archive's root.</summary>
+    ''' <summary>A folder inside an archive; the name "" is the archive's root, "\", and the others end in "\".</summary>
     Public MustInherit Class ArchivedFolder
         Inherits AbstractFolder
         Friend ReadOnly Store As ArchiveStore
@@ -533,6 +538,8 @@ Namespace Xceed.FileSystem
             host = New DiskFile(zipFile.FullName)
             Store = ArchiveStore.Get(zipFile, kind)
             EntryName = ArchiveStore.Key(name)
+            ' A folder below the root is looked up in the archive, so a broken archive fails here.
+            If EntryName <> "" Then Store.Load()
         End Sub
 
         Friend Shared Function Make(ByVal host As DiskFile, ByVal name As String, ByVal kind As ArchiveKind) As ArchivedFolder
@@ -613,7 +620,7 @@ Namespace Xceed.FileSystem
         End Property
         Protected Overrides ReadOnly Property DoFullName() As String
             Get
-                Return "\" & EntryName
+                Return "\" & EntryName & If(EntryName = "", "", "\")
             End Get
         End Property
         Protected Overrides Property DoLastAccessDateTime() As Date
@@ -648,7 +655,7 @@ Namespace Xceed.FileSystem
             End Get
         End Property
         Protected Overrides Sub DoRefresh(ByVal session As FileSystemEventsSession)
-            Store.Load()
+            Store.Forget()
         End Sub
         Protected Overrides ReadOnly Property DoRootFolder() As AbstractFolder
             Get

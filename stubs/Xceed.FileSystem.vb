@@ -64,7 +64,7 @@ Namespace Xceed.FileSystem
 
         Friend Overrides Function IsMatch(ByVal item As FileSystemItem) As Boolean
             If (scope = FilterScope.Folder) <> (TypeOf item Is AbstractFolder) Then Return True
-            If matchPath Then Return pattern.IsMatch(item.FullName.Replace("/", "\").TrimStart("\"c))
+            If matchPath Then Return pattern.IsMatch(item.FullName.Replace("/", "\").Trim("\"c))
             Return pattern.IsMatch(item.Name)
         End Function
 

@@ -43,6 +43,8 @@ Public Class JobsTests
     <Fact>
     Public Sub AnOpenArchiveListsFoldersFirstAndIsWalkedWithEnterAndBackspace()
         Run(Sub()
+            Directory.CreateDirectory(Path.Combine(work, "src", "docs", "img"))
+            File.WriteAllText(Path.Combine(work, "src", "docs", "img", "logo.txt"), "logo")
             For Each name As String In {"w.zip", "w.tar"}
                 Dim attributes As New ArchiverAttributes
                 attributes.SetAttributes(6, 8, 0, Path.Combine(work, name), New ArrayList From {Path.Combine(work, "src", "a.txt"), Path.Combine(work, "src", "docs") & "\*.*"}, True, 0, False)
@@ -52,8 +54,11 @@ Public Class JobsTests
                 Assert.Equal("docs,a.txt", Listed())
                 Assert.Equal("Total 2 files", main.statSec.Text)
                 Press(Keys.Enter, "docs")
-                Assert.Equal("...,c.txt", Listed())
-                Assert.Equal("Total 1 files", main.statSec.Text)
+                Assert.Equal("...,img,c.txt", Listed())
+                Assert.Equal("Total 2 files", main.statSec.Text)
+                ' A folder's place is its files' place.
+                Dim place As Func(Of Integer, String) = Function(row) main.lwFiles.Items(row).SubItems(main.lwFiles.Columns.IndexOf(main.clnPath)).Text
+                Assert.Equal(place(2), place(1))
                 Press(Keys.Back)
                 Assert.Equal("docs,a.txt", Listed())
             Next

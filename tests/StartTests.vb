@@ -38,6 +38,18 @@ Public Class StartTests
             Assert.Equal("a.txt", main.lwFiles.Items(0).Text)
             Assert.Equal(1, main.imglFilesSmallIcons.Images.Count)
             Assert.Equal("Total 1 files", main.statSec.Text)
+
+            ' A broken archive after it brings the program's own message and empties the window;
+            ' OpenArchive, going on with the archive closed, then reports an error of its own.
+            Dim broken As String = Path.Combine(work, "broken.zip")
+            File.WriteAllText(broken, "plain text")
+            Dim said As New List(Of String)
+            OnMessage(Sub(m) said.Add(m))
+            OnMessage(Sub(m) said.Add(m))
+            main.OpenArchive(broken)
+            Assert.Equal("The archive seems to be corupted", said.First())
+            Assert.Equal(0, main.lwFiles.Items.Count)
+            Assert.False(main.menuClose.Enabled)
             End Sub)
     End Sub
 End Class
