@@ -29,8 +29,7 @@ Public Class DeleteOptionsForm
         DialogResult = Windows.Forms.DialogResult.OK
         If rbSelected.Checked Then
             RaiseEvent DeleteSelected()
-        ElseIf rbAll.Checked OrElse txtFilter.Text.IndexOf("*.*") >= 0 Then
-            ' As in Extract's filter, "*.*" stands for every file.
+        ElseIf rbAll.Checked Then
             RaiseEvent DeleteAllFiles()
         Else
             ' "*.txt *.doc" gives ".txt" and ".doc".

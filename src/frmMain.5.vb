@@ -112,8 +112,9 @@ Partial Public Class frmMain
         For Each current In archFiles
 
             ' GetExtension keeps the leading dot, so "C:\a\b.txt" gives ".txt" and filter values
-            ' must include it. ContainsValue uses Equals, which is case-sensitive.
-            If filters.ContainsValue(System.IO.Path.GetExtension(current.FullName)) Then
+            ' must include it. ContainsValue uses Equals, which is case-sensitive. As in Extract's
+            ' filter, "*.*" (the value ".*") stands for every file.
+            If filters.ContainsValue(System.IO.Path.GetExtension(current.FullName)) OrElse filters.ContainsValue(".*") Then
 
                 ' Each file has its own Try, so one failed delete is reported and the rest still
                 ' run.
