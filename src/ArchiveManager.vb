@@ -57,9 +57,11 @@ Module ArchiveManager
         Dim path As String = New String("")
         shell = CreateObject("WScript.Shell")
         path = shell.SpecialFolders("Desktop")
-        ' The .lnk name is shortCutPath up to its last dot, e.g. "C:\a\data.zip" gives
-        ' "C:\a\data.lnk". A path with no dot makes Substring throw.
-        sc = shell.CreateShortcut(shortCutPath.Substring(0, shortCutPath.LastIndexOf(".")) + ".lnk")
+        ' The .lnk name is shortCutPath up to the dot of its extension, e.g. "C:\a\data.zip" gives
+        ' "C:\a\data.lnk"; a name with no extension keeps all of it.
+        Dim dot As Integer = shortCutPath.LastIndexOf(".")
+        If dot <= shortCutPath.LastIndexOfAny(New Char() {"\"c, "/"c}) Then dot = shortCutPath.Length
+        sc = shell.CreateShortcut(shortCutPath.Substring(0, dot) + ".lnk")
         sc.Description = ""
         sc.TargetPath = archiveForShortCut
         sc.WindowStyle = 3 'A Maximized window.

@@ -358,10 +358,10 @@ Module ArchiveModule
             Dim ratio As Double
             Dim compressedSize = CType(File, ZippedFile).CompressedSize
             Dim FileSize = File.Size
-            ' Example: size 1000 and packed 250 give 75%, while packed 1100 gives -10%. A zero
-            ' size divides as Double, giving infinity or NaN text instead of a number. Math.Round
-            ' rounds halves to even, so 62.5 shows as 62%.
-            ratio = (100.0 - (CDbl(compressedSize) / FileSize) * 100.0)
+            ' Example: size 1000 and packed 250 give 75%, while packed 1100 gives -10%. An empty
+            ' file has nothing to compress and shows 0%. Math.Round rounds halves to even, so 62.5
+            ' shows as 62%.
+            ratio = If(FileSize = 0, 0, (100.0 - (CDbl(compressedSize) / FileSize) * 100.0))
             Return Math.Round(ratio).ToString + "%"
         Else Return ""
         End If

@@ -88,9 +88,17 @@ Partial Public Class ArchiverWithProgressForm
             DoActivate()
             SelectActionToDo(zip, archiveAttributes.FilesToCompressProperty)
             DoDeactivate()
+            ' A failure to open, scan or update the archive is told, and the form goes as it does
+            ' after the work.
         Catch ex As Xceed.FileSystem.FileSystemIOException
+            MessageBox.Show(Me, "An error occured - " & ex.Message, "Archiving")
+            Me.Dispose()
         Catch ex As Xceed.FileSystem.ItemIsReadOnlyException
+            MessageBox.Show(Me, "An error occured - " & ex.Message, "Archiving")
+            Me.Dispose()
         Catch ex As Exception
+            MessageBox.Show(Me, "An error occured - " & ex.Message, "Archiving")
+            Me.Dispose()
         End Try
 
     End Sub
@@ -323,6 +331,8 @@ Partial Public Class ArchiverWithProgressForm
             Next
 
 
+        Catch ex As OperationCanceledException
+            ' The user's abort, no error.
         Catch ex As Exception
             MessageBox.Show(Me, "An error occured - " & ex.Message, "Archiving")
         Finally
@@ -365,14 +375,14 @@ Partial Public Class ArchiverWithProgressForm
 
 #Region "Archiving"
     Public Sub m_events_ItemProgression(ByVal sender As Object, ByVal e As Xceed.FileSystem.ItemProgressionEventArgs) Handles m_events.ItemProgression
-        ' On abort the form is closed and disposed, then the method returns before any control is
-        ' touched.
+        ' On abort the form is closed and disposed, and the throw stops the copy before any
+        ' control is touched; the archive keeps what was added before.
         If getAbort() = True Then
             'In case the operation is aborted
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
             Me.Dispose()
-            Return
+            Throw New OperationCanceledException()
         End If
         If Not e.CurrentItem Is Nothing And e.AllItems.Percent <= 100 Then
 

@@ -43,6 +43,7 @@ Public Class ExtractWithProgressForm : Inherits ProgressForm
                 frm.lblFile.Text = tmpFile
                 frm.ShowDialog(Me)
                 Me.OverwriteMode = frm.Result
+                frm.Dispose()
             End If
             If Me.OverwriteMode = frmExtractQuestion.ResultEnum.Yes OrElse Me.OverwriteMode = frmExtractQuestion.ResultEnum.YesForAll Then
                 System.IO.File.Delete(tmpFile)
@@ -96,6 +97,8 @@ Public Class ExtractWithProgressForm : Inherits ProgressForm
             ControlPasswordException()
         Catch ex3 As Xceed.FileSystem.ItemAlreadyExistsException
             MsgBox("Error")
+            ' The form goes as it does after the extraction.
+            DoDeactivate()
         Catch ex2 As Exception
             MessageBox.Show("Error occurred during this operation", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' An abort thrown from ItemProgression also ends here and closes the form.
@@ -188,12 +191,12 @@ Public Class ExtractWithProgressForm : Inherits ProgressForm
     Public Function OpenZipFile() As Boolean
         Try
             Dim fZip As New Xceed.FileSystem.DiskFile(Me.ArchiveName)
-            ' A missing file leaves Archive Nothing, so the Fill methods then list nothing.
+            ' A missing file leaves Archive Nothing, and the caller is told so.
             If fZip.Exists Then Me.Archive = OpenArchiveFile(fZip)
         Catch ex As Exception
             MessageBox.Show("Error " + ex.Message)
         End Try
-        Return True
+        Return Me.Archive IsNot Nothing
     End Function
     ''' <summary>
     ''' The password is applied only to Zip archives. Cancelling clears repeat, so the next

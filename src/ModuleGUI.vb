@@ -25,12 +25,17 @@ Module ModuleGUI
   Private nIndex As Integer = 0
 
   Public Class clsIcon
+    ''' <summary>
+    ''' The names are fixed buffers of 260 and 80 characters in the declare's character set, as in
+    ''' the native SHFILEINFO.
+    ''' </summary>
+    <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Auto)> _
     Private Structure SHFILEINFO
       Public hIcon As IntPtr
       Public iIcon As Integer
       Public dwAttributes As Integer
-      <MarshalAs(UnmanagedType.LPStr)> Public szDisplayName As String
-      <MarshalAs(UnmanagedType.LPStr)> Public szTypeName As String
+      <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Public szDisplayName As String
+      <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=80)> Public szTypeName As String
       Public Sub New(ByVal B As Boolean)
         hIcon = IntPtr.Zero
         iIcon = 0
@@ -57,6 +62,7 @@ Module ModuleGUI
     End Enum
 
     Private Declare Auto Function SHGetFileInfo Lib "shell32" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlagsn As SHGFI) As Integer
+    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
 
 
     ''' <summary>
@@ -74,8 +80,10 @@ Module ModuleGUI
       ' Adding the size acts as Or because bit 0 is clear: &H110 + 1 = &H111 for a small icon, and
       ' &H110 for a large one.
       FullFlags += IconSize
-      SHGetFileInfo(Path, SHGFI_ICON, FI, Size, FullFlags)
-      Ico = Icon.FromHandle(FI.hIcon)
+      SHGetFileInfo(Path, IO.FileAttributes.Normal, FI, Size, FullFlags)
+      ' The icon is copied, so the shell's handle can be destroyed at once.
+      Ico = CType(Icon.FromHandle(FI.hIcon).Clone(), System.Drawing.Icon)
+      DestroyIcon(FI.hIcon)
 
       ' An empty SaveIconPath skips saving. Otherwise FileMode.Create overwrites any existing
       ' file.
@@ -90,8 +98,10 @@ Module ModuleGUI
     Public Shared Function ImageToIcon(ByVal SourceImage As System.Drawing.Image) As System.Drawing.Icon
       Dim Bmp As New System.Drawing.Bitmap(SourceImage), Ico As System.Drawing.Icon
       ' GetHicon creates its own handle, so the bitmap can be disposed while the icon stays
-      ' usable.
-      Ico = System.Drawing.Icon.FromHandle(Bmp.GetHicon)
+      ' usable. The icon is a copy, and that handle is destroyed too.
+      Dim hIcon As IntPtr = Bmp.GetHicon
+      Ico = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+      DestroyIcon(hIcon)
       Bmp.Dispose()
       Return Ico
     End Function
@@ -126,12 +136,13 @@ Module ModuleGUI
       If CType(x, ListViewItem).Text = "..." Then Return -1
       If CType(y, ListViewItem).Text = "..." Then Return 1
 
-      Select Case sortType
+      ' A row lacking the column is sorted as text in every mode, before a row that has it.
+      Select Case If(CType(x, ListViewItem).SubItems.Count <= col OrElse CType(y, ListViewItem).SubItems.Count <= col, 0, sortType)
         'Text sort
         Case 0
-          ' A row lacking the column sorts before a row that has it.
+          ' A row lacking the column sorts before a row that has it; two such rows are equal.
           If CType(x, ListViewItem).SubItems.Count <= col Then
-            iComp = -1
+            iComp = If(CType(y, ListViewItem).SubItems.Count <= col, 0, -1)
           ElseIf CType(y, ListViewItem).SubItems.Count <= col Then
             iComp = 1
           Else
@@ -155,8 +166,9 @@ Module ModuleGUI
               iComp = 0
             End If
           Catch ex As Exception
-            ' Text that fails to parse or falls outside the Int32 range puts x first.
-            iComp = -1
+            ' Text that fails to parse or falls outside the Int32 range sorts before a number, and
+            ' two such cells are equal.
+            iComp = If(Int32.TryParse(CType(x, ListViewItem).SubItems.Item(col).Text.TrimEnd("%"c), 0), 1, If(Int32.TryParse(CType(y, ListViewItem).SubItems.Item(col).Text.TrimEnd("%"c), 0), -1, 0))
           End Try
         Case 2
           If CType(x, ListViewItem).SubItems.Item(col).Text = " " Or CType(y, ListViewItem).SubItems.Item(col).Text = " " Then

@@ -52,6 +52,8 @@ Public Class PrintFile
       Next i
     Catch ex As Exception
       System.Windows.Forms.MessageBox.Show("An error occurred: " & ex.Message)
+      ' The failed entry counts as printed, so the next page goes on after it.
+      count = count + 1
     End Try
     ' Runs after the loop so that the count of rows drawn on this page decides whether another
     ' page follows.
@@ -94,10 +96,12 @@ Public Class PrintFile
     ' The page number sits at a fixed x of 750.
     Dim xPositions As Integer() = New Integer() {ev.MarginBounds.Left, 750, ev.MarginBounds.Left, ev.MarginBounds.Left + 400, ev.MarginBounds.Left + 550, ev.MarginBounds.Left + 650}
     Dim yPositions As Integer() = New Integer() {50, 50, 80, 80, 80, 80}
+    Dim headFont As New System.Drawing.Font("Arial", 10, FontStyle.Bold)
 
     For i = 0 To mask.Length - 1
-      Print(ev, mask(i), xPositions(i), yPositions(i), New System.Drawing.Font("Arial", 10, FontStyle.Bold))
+      Print(ev, mask(i), xPositions(i), yPositions(i), headFont)
     Next i
+    headFont.Dispose()
   End Sub
 
   Private Sub Print(ByRef ev As System.Drawing.Printing.PrintPageEventArgs, ByVal File As AbstractFile, ByVal count As Integer)
@@ -108,14 +112,17 @@ Public Class PrintFile
     Dim currentY As Single
 
     k = File
-    ' Each row is one Arial 10 line below the last, so row 0 lies on the top margin.
-    currentY = ev.MarginBounds.Top + (count * (New Font("Arial", 10, FontStyle.Regular).GetHeight(ev.Graphics)))
+    ' Each row is one Arial 10 line below the last, so row 0 lies on the top margin. One font
+    ' serves the row and is then disposed.
+    Dim rowFont As New System.Drawing.Font("Arial", 10, FontStyle.Regular)
+    currentY = ev.MarginBounds.Top + (count * (rowFont.GetHeight(ev.Graphics)))
     params = New String() {ControlFileLength((CType(File, FileSystemItem).Name)), Convert.ToString(CType(File, FileSystemItem).LastWriteDateTime), Convert.ToString(File.Size), GetCompressedPercents(k)}
     xPositions = New Integer() {ev.MarginBounds.Left, ev.MarginBounds.Left + 400, ev.MarginBounds.Left + 550, ev.MarginBounds.Left + 650}
 
     For i = 0 To params.Length - 1
-      Print(ev, params(i), xPositions(i), currentY, New System.Drawing.Font("Arial", 10, FontStyle.Regular))
+      Print(ev, params(i), xPositions(i), currentY, rowFont)
     Next i
+    rowFont.Dispose()
   End Sub
 
   Private Sub Print(ByRef ev As System.Drawing.Printing.PrintPageEventArgs, ByVal Label As String, ByVal XPosition As Integer, ByVal Yposition As Integer, ByVal Font As Font)

@@ -13,8 +13,9 @@ Public Class Registers
     'Sub InitializeAttributes
     Private Sub InitializeAttributes()
 
-        ' CreateSubKey makes sure the key path exists before OpenRegister opens it.
-        Reg2 = Reg1.CreateSubKey("Software").CreateSubKey("WinZip").CreateSubKey("Favorites")
+        ' CreateSubKey makes sure the key path exists before OpenRegister opens it; given the
+        ' whole path, it leaves no handle open on the keys above.
+        Reg2 = Reg1.CreateSubKey("Software\WinZip\Favorites")
         CloseRegister()
         OpenRegister()
     End Sub
@@ -28,7 +29,8 @@ Public Class Registers
     Private Sub OpenRegister()
 
         ' The key is reopened for writing on each call, so the value names are read fresh before
-        ' every change.
+        ' every change. The key opened before is closed first.
+        Reg2.Close()
         Reg2 = Reg1.OpenSubKey("Software\WinZip\Favorites", True)
         RegisterNameValues = Reg2.GetValueNames()
     End Sub
@@ -43,6 +45,7 @@ Public Class Registers
                 ' A directory that is already stored returns False and writes nothing.
                 If (DirectoryName = Reg2.GetValue(RegisterNameValues(j))) Then
                     MsgBox("Such directory already exists", MsgBoxStyle.Information, "Adding to favorite")
+                    CloseRegister()
                     Return False
                 End If
                 ' Str adds a leading space, so names look like "WIZDIR 3". Skipping 7 characters

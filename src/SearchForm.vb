@@ -109,11 +109,11 @@ Public Class SearchForm
         PrepareToSearch()
 
         ' The scan runs on its own thread. btnOK stays disabled until the scan finishes or is
-        ' stopped.
-        SearchThread = New System.Threading.Thread(AddressOf ScanDirectory)
-        SearchThread.Start()
+        ' stopped; both are set before it starts, so a scan that ends at once clears them.
         isScanning = True
         btnOK.Enabled = False
+        SearchThread = New System.Threading.Thread(AddressOf ScanDirectory)
+        SearchThread.Start()
 
     End Sub
 

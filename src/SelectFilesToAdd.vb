@@ -108,8 +108,10 @@ Public Class SelectFilesToAdd
         ZipAttributes = New ArchiverAttributes
         CompressionAction()
         ' ArchiveNameProperty and PasswordProperty are shared members, not part of the
-        ' ZipAttributes instance. That is why Cancel clears the password.
+        ' ZipAttributes instance. That is why Cancel clears the password, and an unticked
+        ' Password box too.
         ArchiverAttributes.ArchiveNameProperty = Me.FileName
+        If Not cbxPassword.Checked Then ArchiverAttributes.PasswordProperty = ""
         CompressionMethodAndLevelAttributes()
         ZipAttributes.IncludeSubfoldersProperty = cbSubfolders.Checked
         InitializeSpanning()
@@ -136,8 +138,9 @@ Public Class SelectFilesToAdd
                 ZipAttributes.SpanningValueProperty = 700000000
             Case 8
                 ' The Custom size is in KBytes; for example, 1400 becomes 1,400,000. MaxLength 6
-                ' caps it at 999,999,000.
-                ZipAttributes.SpanningValueProperty = Int(txtSize.Text) * 1000
+                ' caps it at 999,999,000. Val reads the leading digits, so an empty box gives 0,
+                ' which splits nothing.
+                ZipAttributes.SpanningValueProperty = Int(Val(txtSize.Text)) * 1000
             Case 9
                 ZipAttributes.AllowSpanningProperty = False
                 ZipAttributes.SpanningValueProperty = 0
@@ -239,16 +242,21 @@ Public Class SelectFilesToAdd
     Private Delegate Sub delDoLoadLv()
     Private Sub DoLoadLv()
         ' ListView items may only be touched on the thread that created the control, so the worker
-        ' thread hands the whole loop to the UI thread and returns when it is done.
-        If lv1.InvokeRequired Then
-            lv1.Invoke(New delDoLoadLv(AddressOf DoLoadLv))
-            Exit Sub
-        End If
-        Dim lvi As ListViewItem
-        For Each lvi In lv1.Items
-            lvi.ImageIndex = ExpTreeLib.SystemImageListManager.GetIconIndex(lvi.Tag, False)
-        Next lvi
-        Event1.Set()
+        ' thread hands the whole loop to the UI thread and returns when it is done. A dialog closed
+        ' before then leaves no list to walk, and the pass still counts as done.
+        Try
+            If lv1.InvokeRequired Then
+                lv1.Invoke(New delDoLoadLv(AddressOf DoLoadLv))
+                Exit Sub
+            End If
+            Dim lvi As ListViewItem
+            For Each lvi In lv1.Items
+                lvi.ImageIndex = ExpTreeLib.SystemImageListManager.GetIconIndex(lvi.Tag, False)
+            Next lvi
+            Event1.Set()
+        Catch ex As InvalidOperationException
+            Event1.Set()
+        End Try
     End Sub
     Private Sub AfterNodeSelect(ByVal pathName As String, ByVal CSI As CShItem) Handles ExpTree1.ExpTreeNodeSelected
         cboPath.Text = pathName
@@ -278,8 +286,10 @@ Public Class SelectFilesToAdd
             lvis.AddRange(SubItems)
             lvis.AddRange(Files)
             ' Waits for any earlier icon pass to finish before the items it is walking are
-            ' cleared.
-            Event1.WaitOne()
+            ' cleared. That pass runs on this thread, so the waiting lets it run.
+            Do Until Event1.WaitOne(10)
+                Application.DoEvents()
+            Loop
             lv1.BeginUpdate()
             lv1.Items.Clear()
             Dim o As Object
@@ -317,7 +327,10 @@ Public Class SelectFilesToAdd
             LoadLV1Images()
         Else
             lv1.Items.Clear()
-            sbr1.Text = pathName & " Has No Items"
+            ' The status bar shows its panels, so the message goes into them.
+            Me.Text = pathName
+            sbr1.Panels(0).Text = pathName & " Has No Items"
+            sbr1.Panels(1).Text = ""
         End If
     End Sub
 

@@ -67,6 +67,8 @@ Public Class ShellCompress
         ' This is set through the class, not the instance, so the value outlives this dialog and
         ' is what finishedArchiving reports.
         ArchiverAttributes.ArchiveNameProperty = txtFileName.Text
+        ' The password is shared as well, so an unticked Password box clears what was set.
+        If Not cbxPassword.Checked Then ArchiverAttributes.PasswordProperty = ""
         Me.CompressionMethodAndLevelAttributes()
 
         ZipAttributes.IncludeSubfoldersProperty = cbSubfolders.Checked
@@ -98,8 +100,9 @@ Public Class ShellCompress
                 ZipAttributes.SpanningValueProperty = 700000000
             Case 8 'A custom value was used for spanning
                 ' The custom size is in KBytes, e.g. 1400 gives 1,400,000 bytes; MaxLength 6 caps
-                ' it at 999,999,000.
-                ZipAttributes.SpanningValueProperty = Int(txtSize.Text) * 1000
+                ' it at 999,999,000. Val reads the leading digits, so an emptied box gives 0, which
+                ' splits nothing.
+                ZipAttributes.SpanningValueProperty = Int(Val(txtSize.Text)) * 1000
             Case 9 'No spanning
                 ZipAttributes.AllowSpanningProperty = False
                 ZipAttributes.SpanningValueProperty = 0

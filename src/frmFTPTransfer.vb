@@ -47,13 +47,15 @@ Public Class frmFTPTransfer
 
     ''' <summary>
     ''' The dialog is shown and painted before Transfer runs, because the upload blocks the UI
-    ''' thread until it returns. The form then closes itself.
+    ''' thread until it returns. The form then closes itself. A Cancel confirmed meanwhile keeps
+    ''' its result.
     ''' </summary>
     Private Sub frmFTPTransfer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Visible = True
         Me.Activate()
         Application.DoEvents()
-        result = Transfer(fileName, JobData)
+        Dim transferred As ResultType = Transfer(fileName, JobData)
+        If result <> ResultType.Canceled Then result = transferred
         Me.Close()
     End Sub
 
@@ -162,11 +164,13 @@ Public Class frmFTPTransfer
 
         Catch ex As Exception
         End Try
+        ' A Cancel confirmed during the DoEvents above stops the upload.
+        If Me.result = ResultType.Canceled Then Throw New OperationCanceledException()
     End Sub
     Private Sub m_events_ItemException(ByVal sender As Object, ByVal e As Xceed.FileSystem.ItemExceptionEventArgs)
         ' Any item error stops the whole copy.
         e.Action = ItemExceptionAction.Abort
-        Me.result = ResultType.mError
+        If Me.result <> ResultType.Canceled Then Me.result = ResultType.mError
     End Sub
 
 #End Region

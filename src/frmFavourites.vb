@@ -32,6 +32,7 @@ Public Class frmFavourites
         Dim sf As SearchForm
         sf = New SearchForm(getFilter, lvFavorites, Me)
         sf.ShowDialog()
+        sf.Dispose()
     End Sub
 
     ''' <summary>

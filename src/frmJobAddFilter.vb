@@ -24,7 +24,7 @@ Public Class frmJobAddFilter
     End Sub
 
     Private Sub frmJobAddFilter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Lets the user type at once.
-        txtFilter.Focus()
+        ' Lets the user type at once. Select works before the form is shown, where Focus does not.
+        txtFilter.Select()
     End Sub
 End Class

@@ -17,6 +17,8 @@ Public Class frmJobFilesFilters
         Dim f As New frmJobAddFilter
         If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Dim _filter As String = f.txtFilter.Text
+            ' The filter dialog is done with in either branch.
+            f.Dispose()
             ' Empty input is dropped silently; spaces-only text is not empty and is added.
             If _filter = "" Then Exit Sub
             For i As Integer = 0 To lstInclude.Items.Count - 1
@@ -30,6 +32,8 @@ Public Class frmJobFilesFilters
                 End If
             Next
             lstInclude.Items.Add(_filter)
+        Else
+            f.Dispose()
         End If
     End Sub
 
@@ -44,6 +48,7 @@ Public Class frmJobFilesFilters
         Dim f As New frmJobAddFilter
         If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Dim _filter As String = f.txtFilter.Text
+            f.Dispose()
             If _filter = "" Then Exit Sub
             For i As Integer = 0 To lstExclude.Items.Count - 1
                 If lstExclude.Items.Item(i) = _filter Then
@@ -55,6 +60,8 @@ Public Class frmJobFilesFilters
                 End If
             Next
             lstExclude.Items.Add(_filter)
+        Else
+            f.Dispose()
         End If
     End Sub
 

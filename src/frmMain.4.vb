@@ -167,6 +167,7 @@ Partial Public Class frmMain
 
         extrForm = New ExtractForm(GetPath(Archive.HostedFullName), GetSelectedFilesAsArrayList, hasSelectedFile)
         extrForm.ShowDialog(Me)
+        extrForm.Dispose()
     End Sub
 
     Public Overloads Sub OpenArchive(ByVal archiveName As String)
@@ -594,16 +595,18 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' This maps a visible column position to its column index by adding one for each disabled
-    ''' column up to pos. With only column 2 disabled, pos 3 gives 4.
+    ''' column up to the index reached. With only column 2 disabled, pos 3 gives 4; with columns 3
+    ''' and 4 disabled, 5.
     ''' </summary>
     Private Function GetColumnCount(ByVal pos As Integer) As Integer
         Dim i As Integer
         GetColumnCount = pos
-        For i = 0 To pos
+        Do While i <= GetColumnCount
             If Me.EnableArchColumns.GetValue(i) = False Then
                 GetColumnCount += 1
             End If
-        Next
+            i += 1
+        Loop
     End Function
 
 
@@ -659,6 +662,13 @@ Partial Public Class frmMain
     Private WithEvents process As Process
 
     Private Sub launchedFiles_Exited(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        ' When the window goes, every file still tracked is cleaned up.
+        If sender Is Me Then
+            For Each launched As Object In New ArrayList(launchedFiles.Keys)
+                launchedFiles_Exited(launched, e)
+            Next
+            Return
+        End If
         Try
             ' launchedFiles maps each started process to its temporary path. A file that cannot be
             ' deleted stays, and the error is ignored.
@@ -692,6 +702,8 @@ Partial Public Class frmMain
             process = CType(elLst.Item(i), Process)
             If process.HasExited Then
                 launchedFiles_Exited(process, Nothing)
+                ' Cleaned up, the process is no longer tracked.
+                launchedFiles.Remove(process)
             End If
         Next
 

@@ -56,7 +56,13 @@ Partial Public Class frmMain
                     Try
                         QuickZip.Unzip(GetPath(Archive.HostedFullName), tempFolder, pwd, _
                             True, False, False, archiveOffset & "\" & lwFiles.SelectedItems(0).text)
-                        System.Diagnostics.Process.Start(tempFolder & "\" & arcFile.Name)
+                        ' The decrypted copy is tracked as the other branch's is, so it is deleted
+                        ' once its program has ended.
+                        process = New System.Diagnostics.Process
+                        process.StartInfo.FileName = tempFolder & "\" & arcFile.Name
+                        launchedFiles.Add(process, process.StartInfo.FileName)
+                        launchedFilesTimer.Enabled = True
+                        process.Start()
                     Catch ex As Exception
                         MsgBox("Invalid password", MsgBoxStyle.Exclamation, "EasyZip")
                     End Try
@@ -201,6 +207,7 @@ Partial Public Class frmMain
     Private Sub GoToProperties()
         Dim properties As New frmInfo(Archive)
         properties.ShowDialog()
+        properties.Dispose()
         properties = Nothing
     End Sub
 
@@ -437,7 +444,8 @@ Partial Public Class frmMain
                 ' The "..." entry can never stay selected (see SelectedIndexChanged), so focus is
                 ' what marks it for LaunchFile.
                 Case Keys.Back
-                    If lwFiles.Items(0).Text = "..." Then
+                    ' An empty listing at the root has no row to go up from.
+                    If lwFiles.Items.Count > 0 AndAlso lwFiles.Items(0).Text = "..." Then
                         DeselectFiles()
                         lwFiles.Items(0).Focused = True
                         LaunchFile()
@@ -672,9 +680,9 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' If any setting fails to read or convert, the INI file is rebuilt with defaults and loading
-    ''' starts again from the top.
+    ''' starts again from the top, once.
     ''' </summary>
-    Private Sub LoadSettings()
+    Private Sub LoadSettings(Optional ByVal retried As Boolean = False)
         Try
             Dim iniClass As New IniFile(iniFilePath, False)
             Dim config As ConfigExe.Command
@@ -694,7 +702,7 @@ Partial Public Class frmMain
 
         Catch ex As Exception
             LoadDefaultIniFile()
-            LoadSettings()
+            If Not retried Then LoadSettings(True)
         End Try
 
     End Sub

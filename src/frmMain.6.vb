@@ -173,14 +173,14 @@ Partial Public Class frmMain
         If f.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
             Return
         End If
-        ' The job is scheduled before the save, so it is in the timer list and the stored job list
-        ' even if saving fails.
+        ' The next start time is saved with the job, which joins the timer list and the stored job
+        ' list only once its file is written.
         Me.RescheduleJob(JobData)
-        Me.AddJobToSchedule(JobData)
         If JobData.Save = False Then
             MessageBox.Show(Me, "An error was encountered while trying to save the job file", "EasyZip Job", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End If
+        Me.AddJobToSchedule(JobData)
     End Sub
 
     Private Sub mnuEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEdit.Click
@@ -479,6 +479,7 @@ Partial Public Class frmMain
                 Catch ex As Exception
                     If ShowMsg Then MessageBox.Show(Me, "An error was encountered while transfering the files to the Ftp Server", "EasyZip Job", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
+                FTPDlg.Dispose()
             End If
         End With
         Return ArchiveFile
@@ -548,10 +549,9 @@ Partial Public Class frmMain
         'add all files matching the specified attributes (if needed)
         'and the file filters to the list
         For i = 0 To fInfos.Length - 1
-            ' And binds tighter than OrElse here. With AttrSet, a file counts only when one of its
-            ' low eight attribute bits is set, ReadOnly through Temporary, Archive included.
-            ' Without AttrSet, attributes are ignored.
-            If Not AttrSet OrElse fInfos(i).Attributes And 255 Then
+            ' And binds tighter than OrElse here. With AttrSet, a file counts only when its Archive
+            ' attribute is set. Without AttrSet, attributes are ignored.
+            If Not AttrSet OrElse fInfos(i).Attributes And FileAttributes.Archive Then
                 If ShouldIncludeFile(fInfos(i).Name, FiltersInclude, FiltersExclude) Then
                     files.Add(fInfos(i).FullName)
                 End If
@@ -610,7 +610,8 @@ Partial Public Class frmMain
             Return (fileName.IndexOf(pattern) >= 0)
         End If
         'if the pattern has extension check that the extensions match
-        Dim fileExt As String = fileName.Substring(dPos + 1)
+        ' A name with no dot has an empty extension.
+        Dim fileExt As String = fileName.Substring(Math.Min(dPos + 1, fileName.Length))
         Dim patternExt As String = pattern.Substring(dPos2 + 1)
         ' The extension after the last dot must equal the pattern's extension. Option Compare Text
         ' makes this case-insensitive, so "*.txt" matches "notes.TXT".

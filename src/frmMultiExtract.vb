@@ -164,8 +164,8 @@ Public Class frmMultiExtract
         Extracting = True
 
         ' Initialize the ProgressAll Bar, to allow the
-        ' % Display of total ..
-        ProgressAll.Maximum = (ExtractData.Archives.Count) * 100
+        ' % Display of total .. The total covers every archive.
+        ProgressAll.Maximum = 100
 
         ' Calculate total size to extract ..
         ExtractData.CalcTotalSize()
@@ -265,6 +265,7 @@ Public Class frmMultiExtract
                     ExtractQuestion.lblFile.Text = Fn
                     ExtractQuestion.ShowDialog(Me)
                     OverwriteMode = ExtractQuestion.Result
+                    ExtractQuestion.Dispose()
                 End If
 
                 If OverwriteMode = frmExtractQuestion.ResultEnum.Yes _
@@ -344,8 +345,10 @@ Public Class frmMultiExtract
                         zcItem.File.CopyTo(m_events, Nothing, Folder, False)
                     End If
                 End If
+                ' Cancel ends the batch here, with the entries left unread.
                 If OverwriteMode = frmExtractQuestion.ResultEnum.Cancel Then
                     NextArchive()
+                    Exit Sub
                 End If
             Next
             NextArchive()
@@ -353,6 +356,8 @@ Public Class frmMultiExtract
             ControlPasswordException()
         Catch ex As Xceed.FileSystem.ItemAlreadyExistsException
             MsgBox("Error", MsgBoxStyle.OkOnly)
+            ' The batch goes on with the next archive.
+            NextArchive()
         Catch ex As System.Exception
             MessageBox.Show("Error occurred during this operation", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()

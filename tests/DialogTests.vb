@@ -59,6 +59,27 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub TheAddDialogTakesAFolderPickedAtOnceAndLeavesOutAnUntickedPasswordAndAnEmptySize()
+        Run(Sub()
+            Dim zip As String = Path.Combine(work, "plain.zip")
+            Dim dialog As New SelectFilesToAdd(zip, True, "")
+            dialog.Show()
+            Settle()
+            ' The second folder comes before the first one's icons are in.
+            dialog.ExpTree1.ExpandANode(Path.Combine(work, "src", "docs"))
+            dialog.ExpTree1.ExpandANode(Path.Combine(work, "src"))
+            Settle()
+            For Each item As ListViewItem In dialog.lv1.Items
+                item.Selected = True
+            Next
+            UntickAPasswordAndEmptyTheSize(dialog.cbxPassword, dialog.btnPassword, dialog.cbSplit, dialog.txtSize)
+            Click(dialog.btnAdd)
+            Assert.Equal("\a.txt,\b.log,\docs\c.txt", Entries(zip))
+            Assert.False(ArchiveModule.IsEncrypted(ArchiveModule.GetArchivedFile(New DiskFile(zip), "a.txt")))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ExtractGoesToTheFolderPickedInItsTreeOrMadeInIt()
         Run(Sub()
             Dim zip As String = MakeZip(work, "x.zip")

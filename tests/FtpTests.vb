@@ -61,6 +61,15 @@ Public Class FtpTests
             OnMessage(Sub(m) said = m)
             main.RunJob(job)
             Assert.Equal("An error was encountered while transfering the files to the Ftp Server", said)
+
+            ' Cancel, confirmed while it sends, keeps the archive that was not sent.
+            job.FTPPassword = "secret"
+            job.FTPOverwrite = True
+            OnTick(Of frmFTPTransfer)(Sub(f)
+                                          OnMessage(result:=DialogResult.Yes, whilePumped:=True)
+                                          Click(f.btnCancel)
+                                      End Sub)
+            Assert.True(File.Exists(main.RunJob(job)))
             main.Dispose()
             End Sub)
     End Sub

@@ -62,6 +62,12 @@ Public Class JobsTests
                 Press(Keys.Back)
                 Assert.Equal("docs,a.txt", Listed())
             Next
+            ' An empty zip has no row to go up from.
+            Dim empty As String = Path.Combine(work, "empty.zip")
+            File.WriteAllBytes(empty, New Byte() {&H50, &H4B, 5, 6}.Concat(New Byte(17) {}).ToArray())
+            main.OpenArchive(empty)
+            Press(Keys.Back)
+            Assert.Equal("", Listed())
             End Sub)
     End Sub
 
@@ -428,6 +434,23 @@ Public Class JobsTests
                                        End Sub)
             main.mnuMultiExtract.PerformClick()
             Assert.Equal("charlie", File.ReadAllText(Path.Combine(picked, "docs", "c.txt")))
+            ' Again, asked for each file that is there: Cancel ends it all.
+            Dim asked As Integer = 0
+            OnOpen(Of frmMultiExtract)(Sub(multi)
+                                           OnFolderPick(picked)
+                                           Click(multi.Button6)
+                                           OnFolderPick(archives)
+                                           Click(multi.AddFoldersBtn)
+                                           multi.OverWriteCheck.Checked = False
+                                           OnOpen(Of frmExtractQuestion)(Sub(q)
+                                                                             asked += 1
+                                                                             Click(q.btnCancel)
+                                                                         End Sub)
+                                           Click(multi.ExtractBtn)
+                                       End Sub)
+            main.mnuMultiExtract.PerformClick()
+            Assert.Equal(1, asked)
+            Assert.True(main.Enabled)
             End Sub)
     End Sub
 
@@ -481,6 +504,12 @@ Public Class JobsTests
             job.ReplaceArchive = True
             Dim archive As String = main.RunJob(job)
             Assert.Equal("\a.txt,\docs\c.txt", Entries(archive))
+            ' A name with no extension is held to the filters as well.
+            File.WriteAllText(Path.Combine(work, "src", "README"), "readme")
+            job.FiltersInclude = {"*.txt"}
+            Assert.Equal("\a.txt,\docs\c.txt", Entries(main.RunJob(job)))
+            File.Delete(Path.Combine(work, "src", "README"))
+            job.FiltersInclude = {"*.*"}
             job.ReplaceArchive = False
             ' Only files newer than their entries are added again.
             File.WriteAllText(Path.Combine(work, "src", "a.txt"), "newer")
@@ -523,6 +552,30 @@ Public Class JobsTests
             main.mnuEdit.PerformClick()
             Pump()
             Assert.Empty(frmMain.JobDataStruct.Open(jobFile).FiltersExclude)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ArchivingSaysWhyItFailedAndStopsWhenCancelled()
+        Run(Sub()
+            ' A job whose folder is a file has nowhere to write its archive.
+            Dim job As New frmMain.JobDataStruct(Path.Combine(work, "nowhere.ezj"))
+            job.Files = {Path.Combine(work, "src") & "\*.*"}
+            job.ArchiveFolder = Path.Combine(work, "src", "a.txt") & "\"
+            Dim said As String = Nothing
+            OnMessage(Sub(m) said = m)
+            main.RunJob(job)
+            Assert.StartsWith("An error occured - ", said)
+            ' Cancel in the progress window stops the archiving.
+            Dim many As String = Directory.CreateDirectory(Path.Combine(work, "many")).FullName
+            For i As Integer = 1 To 20
+                File.WriteAllText(Path.Combine(many, "f" & i & ".txt"), New String("x"c, 1000))
+            Next
+            job.Files = {many & "\*.*"}
+            job.ArchiveFolder = work & "\"
+            OnTick(Of ArchiverWithProgressForm)(Sub(f) Click(f.Button1))
+            Dim archive As String = main.RunJob(job)
+            Assert.InRange(ArchiveModule.OpenArchiveFile(archive).GetFiles(True).Length, 0, 19)
             End Sub)
     End Sub
 
@@ -587,8 +640,11 @@ Public Class JobsTests
             dialog.Show()
             Pump()
             dialog.txtFileName.Text = zip
+            ' A password set and then unticked, and an emptied custom size, are left out.
+            UntickAPasswordAndEmptyTheSize(dialog.cbxPassword, dialog.btnPassword, dialog.cbSplit, dialog.txtSize)
             Click(dialog.btnAdd)
             Assert.Equal("\a.txt,\docs\c.txt", Entries(zip))
+            Assert.False(ArchiveModule.IsEncrypted(ArchiveModule.GetArchivedFile(New Xceed.FileSystem.DiskFile(zip), "a.txt")))
             End Sub)
     End Sub
 

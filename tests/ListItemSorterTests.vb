@@ -19,6 +19,18 @@ Public Class ListItemSorterTests
     End Sub
 
     <Fact>
+    Public Sub RowsLackingTheColumnComeFirstWhenSortedAsNumbersOrDates()
+        ' As when Configuration has removed columns that the Sort menu names.
+        Dim sorted As Func(Of Integer, String, String, String) = Function(type, later, earlier)
+                                                                     Dim rows() As ListViewItem = {Row("x", later), Row("y"), Row("z", earlier)}
+                                                                     Array.Sort(rows, New Archiver.ModuleGUI.ListItemSorter(1, SortOrder.Ascending, type))
+                                                                     Return String.Join(",", rows.Select(Function(r) r.Text))
+                                                                 End Function
+        Assert.Equal("y,z,x", sorted(1, "9", "2"))
+        Assert.Equal("y,z,x", sorted(2, New Date(2021, 1, 1).ToString(), New Date(2020, 1, 1).ToString()))
+    End Sub
+
+    <Fact>
     Public Sub KeepsTheUpRowFirstInBothOrders()
         Assert.Equal("...,a,b", Order(0, SortOrder.Ascending, 0, Row("b"), Row("..."), Row("a")))
         Assert.Equal("...,b,a", Order(0, SortOrder.Descending, 0, Row("b"), Row("..."), Row("a")))

@@ -60,15 +60,37 @@ Public Module Ui
         OnOpen(Function(f) TypeOf f Is T, Sub(f) answer(CType(f, T)))
     End Sub
 
-    ''' <summary>Closes the next message box, handing its text to the caller.</summary>
-    Public Sub OnMessage(Optional ByVal seen As Action(Of String) = Nothing, Optional ByVal result As DialogResult = DialogResult.OK)
-        OnOpen(Function(f) f.GetType().Name = "MessageBoxForm",
-               Sub(f)
-                   Dim text As String = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-                   If seen IsNot Nothing Then seen(text)
-                   f.DialogResult = result
-                   f.Close()
-               End Sub)
+    ''' <summary>
+    ''' Runs answer once on the first open form of type T, from a timer: its ticks come also while
+    ''' a job pumps its own messages, where the UI loop is never idle.
+    ''' </summary>
+    Public Sub OnTick(ByVal fits As Func(Of Form, Boolean), ByVal answer As Action(Of Form))
+        Dim timer As New Timer With {.Interval = 1}
+        AddHandler timer.Tick, Sub()
+                                   Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Visible AndAlso fits(o))
+                                   If f Is Nothing Then Return
+                                   timer.Dispose()
+                                   answer(f)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Public Sub OnTick(Of T As Form)(ByVal answer As Action(Of T))
+        OnTick(Function(f) TypeOf f Is T, Sub(f) answer(CType(f, T)))
+    End Sub
+
+    ''' <summary>
+    ''' Closes the next message box, handing its text to the caller; one that a job opens while it
+    ''' pumps its own messages is closed from a timer.
+    ''' </summary>
+    Public Sub OnMessage(Optional ByVal seen As Action(Of String) = Nothing, Optional ByVal result As DialogResult = DialogResult.OK, Optional ByVal whilePumped As Boolean = False)
+        Dim answer As Action(Of Form) = Sub(f)
+                                            Dim text As String = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                                            If seen IsNot Nothing Then seen(text)
+                                            f.DialogResult = result
+                                            f.Close()
+                                        End Sub
+        If whilePumped Then OnTick(Function(f) f.GetType().Name = "MessageBoxForm", answer) Else OnOpen(Function(f) f.GetType().Name = "MessageBoxForm", answer)
     End Sub
 
     ''' <summary>Picks folder in the next folder browser and presses its OK.</summary>
@@ -117,6 +139,22 @@ Public Module Ui
     ''' <summary>Clicks a control as the user does, shown or not.</summary>
     Public Sub Click(ByVal control As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' In an Add or compress dialog: sets a password through its dialog and then unticks it, and
+    ''' picks the custom split size with its box emptied.
+    ''' </summary>
+    Public Sub UntickAPasswordAndEmptyTheSize(ByVal password As CheckBox, ByVal setPassword As Button, ByVal split As ComboBox, ByVal size As TextBox)
+        password.Checked = True
+        OnOpen(Of Archiver.frmSetPassword)(Sub(f)
+                                               f.txtPassword.Text = "pw"
+                                               Click(f.btnOk)
+                                           End Sub)
+        Click(setPassword)
+        password.Checked = False
+        split.SelectedIndex = 8
+        size.Text = ""
     End Sub
 
     ''' <summary>A folder of the test's own with a.txt, b.log and docs\c.txt.</summary>

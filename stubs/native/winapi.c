@@ -1,8 +1,9 @@
 /* Stand-in for the Windows DLL calls the project declares (kernel32: CopyFile, MoveFile,
- * DeleteFile; shell32: SHGetFileInfo). Mono reaches it through the dllmap entries in the
- * program's app.config. File operations work on the path given, "\" read as "/", and return
- * the Windows values: nonzero on success, 0 on failure. SHGetFileInfo hands back a blank icon:
- * libgdiplus takes a GpBitmap* where System.Drawing expects an HICON. */
+ * DeleteFile; shell32: SHGetFileInfo; user32: DestroyIcon). Mono reaches it through the dllmap
+ * entries in the program's app.config. File operations work on the path given, "\" read as "/",
+ * and return the Windows values: nonzero on success, 0 on failure. SHGetFileInfo hands back a
+ * blank icon: libgdiplus takes a GpBitmap* where System.Drawing expects an HICON, and
+ * DestroyIcon frees it. */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
@@ -90,3 +91,8 @@ static void *get_file_info(const char *path, int attributes, SHFILEINFO_HEAD *in
 
 void *SHGetFileInfo(const char *path, int attributes, SHFILEINFO_HEAD *info, int size, int flags) { return get_file_info(path, attributes, info, size, flags); }
 void *SHGetFileInfoA(const char *path, int attributes, SHFILEINFO_HEAD *info, int size, int flags) { return get_file_info(path, attributes, info, size, flags); }
+
+/* From libgdiplus: frees an image, such as the bitmap behind an icon handle. */
+extern int GdipDisposeImage(void *image);
+
+int DestroyIcon(void *icon) { return icon && GdipDisposeImage(icon) == 0; }
