@@ -82,6 +82,19 @@ Public Class JobsTests
             Assert.Equal("bravo", File.ReadAllText(Path.Combine(IniSettings.tempFolder, "b.log")))
             ' Mono hands no document to a desktop program, so the program reports it.
             Assert.Equal("Unable to execute the file", said)
+            ' An encrypted entry is decrypted there too, and that copy goes at the next check.
+            ArchiverAttributes.PasswordProperty = "pw"
+            main.OpenArchive(MakeZip(work, "locked.zip"))
+            Dim decrypted As String = Path.Combine(IniSettings.tempFolder, "a.txt")
+            OnOpen(Of passwordDialog)(Sub(f)
+                                          f.txtPwd.Text = "pw"
+                                          Click(f.btnOk)
+                                      End Sub)
+            OnMessage()
+            Press(Keys.Enter, "a.txt")
+            Assert.Equal("alpha", File.ReadAllText(decrypted))
+            CallPrivate(main, "launchedFilesTimer_Tick", main.launchedFilesTimer, EventArgs.Empty)
+            Assert.False(File.Exists(decrypted))
             End Sub)
     End Sub
 
