@@ -17,7 +17,8 @@ Public Class SelectFilesToAdd
     Private recentFolders As List(Of String)
     ''' <summary>
     ''' Starts signaled. LoadLV1Images resets it before starting the icon pass, and DoLoadLv sets it
-    ''' once every item has its icon. AfterNodeSelect waits on it before replacing the list items.
+    ''' once every item has its icon, or once it finds the dialog closed. AfterNodeSelect waits on it
+    ''' before replacing the list items.
     ''' </summary>
     Private Shared Event1 As New System.Threading.ManualResetEvent(True)
 
