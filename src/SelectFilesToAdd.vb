@@ -349,7 +349,7 @@ Public Class SelectFilesToAdd
         End If
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbLargeIcons.CheckedChanged
+    Private Sub rbLargeIcons_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbLargeIcons.CheckedChanged
         lv1.View = View.LargeIcon
     End Sub
 

@@ -30,7 +30,7 @@ Public Class ShellCompress
         Next
     End Sub
 
-    Private Sub SelectFilesToAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ShellCompress_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cbAction.SelectedIndex = 0
         cbCompressionMethod.SelectedIndex = 0
         cbCompression.SelectedIndex = 0
@@ -198,7 +198,7 @@ Public Class ShellCompress
         End If
     End Sub
 
-    Private Sub SelectFilesToAdd_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ShellCompress_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         RaiseEvent finishedArchiving(ArchiverAttributes.ArchiveNameProperty)
     End Sub
 

@@ -15,7 +15,7 @@ Public Class frmFavourites
         frmOptions.ShowFavorites()
         frmOptions.ShowDialog()
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFavourites_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Must be set before getFilter runs on the next line, which reads this index; left at -1
         ' it would fall to Case Else and scan for "*.*".

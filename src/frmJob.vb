@@ -7,7 +7,7 @@ Public Class frmJob
     Dim pnlSteps() As Panel
     Dim StepsText As String() = New String() {"Select Files/Folders", "Select Job Type", "Job Options"}
 
-    Private Sub frmJobCreate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmJob_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             pnlSteps = New Panel() {pnlStep1, pnlStep2, pnlStep3}
@@ -238,7 +238,7 @@ Public Class frmJob
     ''' Compression method applies only to Zip (index 0), and the level only when the method is
     ''' Standard (index 0). GZip (index 2) always stores no folder info.
     ''' </summary>
-    Private Sub cboStep3ArchiveType_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboStep3ArchiveType.SelectedIndexChanged
+    Private Sub cboStep3ArchiveType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboStep3ArchiveType.SelectedIndexChanged
         If cboStep3ArchiveType.SelectedIndex = 0 Then
             lblStep3Compression.Enabled = True
             cboStep3CompressionMethod.Enabled = True

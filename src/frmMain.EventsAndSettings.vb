@@ -398,7 +398,7 @@ Partial Public Class frmMain
     ''' Clicking the current sort column flips its direction; a different column always starts
     ''' ascending.
     ''' </summary>
-    Private Sub lwFiles_ColumnClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lwFiles.ColumnClick
+    Private Sub lwFiles_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lwFiles.ColumnClick
         Dim set_Numeric As Int32 = 0
 
         ' GetColumnCount's result picks the comparison mode: 2, 3 and 4 give mode 1, 1 gives mode

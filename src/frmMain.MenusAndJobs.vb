@@ -70,7 +70,7 @@ Partial Public Class frmMain
         menuSortPath.Checked = True
     End Sub
 
-    Private Sub menuCopy_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuCopy.Click
+    Private Sub menuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuCopy.Click
         Dim FldBrowser As New System.Windows.Forms.FolderBrowserDialog
 
         FldBrowser.Description = "Please select a folder " & Chr(10) & "where to copy the archive"
@@ -91,7 +91,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub menuMove_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuMove.Click
+    Private Sub menuMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuMove.Click
         Dim FldBrowser As New System.Windows.Forms.FolderBrowserDialog
         Dim DlgRes As DialogResult
         Dim destFile As String

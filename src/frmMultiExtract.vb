@@ -106,7 +106,7 @@ Public Class frmMultiExtract
         Next
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddFoldersBtn.Click
+    Private Sub AddFoldersBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddFoldersBtn.Click
         Dim Formats As String() = General.GetFormats
         Dim Result As DialogResult = FolderBrowserDialog1.ShowDialog
         Dim FilesArray As String()
@@ -122,7 +122,7 @@ Public Class frmMultiExtract
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddFilesBtn.Click
+    Private Sub AddFilesBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddFilesBtn.Click
         AddArchiveDialog.ShowDialog()
     End Sub
 
@@ -134,7 +134,7 @@ Public Class frmMultiExtract
         If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtExtractDir.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtractBtn.Click
+    Private Sub ExtractBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExtractBtn.Click
         ' First of all resize the form to insert the progress bars
         Me.Height = 306
         Me.Width = 426
