@@ -1,4 +1,4 @@
-' ArchiveObject.vb: Helpers to copy, move, delete, rename archives and create shortcuts to them
+' ArchiveManager.vb: Helpers to copy, move, delete, rename archives and create shortcuts to them
 Option Explicit On
 Imports System.Runtime.InteropServices
 Module ArchiveManager
@@ -17,26 +17,26 @@ Module ArchiveManager
     ' Import the function CopyFile, MoveFile and DeleteFile from Win32 API
     ' CharSet = CharSet.Auto allows marshalling Strings to be done automatically
     Declare Auto Function CopyF Lib "KERNEL32.DLL" Alias "CopyFile" _
-        (ByVal a As String, ByVal s As String, ByVal d As Boolean) As Boolean
+        (ByVal existingFileName As String, ByVal newFileName As String, ByVal failIfExists As Boolean) As Boolean
 
     ''' <summary>
     ''' MoveFile fails when the destination already exists.
     ''' </summary>
     Declare Auto Function MoveF Lib "KERNEL32.DLL" Alias "MoveFile" _
-        (ByVal a As String, ByVal s As String) As Boolean
+        (ByVal existingFileName As String, ByVal newFileName As String) As Boolean
 
     Declare Auto Function DeleteF Lib "KERNEL32.DLL" Alias "DeleteFile" _
-        (ByVal a As String) As Boolean
+        (ByVal fileName As String) As Boolean
 #End Region
-    ' Not used functions that manage the archives
-#Region "Rename Archiver"
+    ' Functions that manage the archives
+#Region "Rename Archive"
     Sub RenameArchive(OldName As String, NewName As String)
         ' Rename raises an error on failure instead of returning a result.
         Rename(OldName, NewName)
     End Sub
 #End Region
 
-#Region "Copy Archiver"
+#Region "Copy Archive"
     Sub CopyArchive(archive As String, destinationArchive As String, Optional ByVal silent As Boolean = False)
         Dim success As Boolean
         ' False lets CopyFile overwrite an existing destination file.
@@ -69,7 +69,7 @@ Module ArchiveManager
     End Sub
 #End Region
 
-#Region "Move Archiver"
+#Region "Move Archive"
     ''' <summary>
     ''' Always shows a message box, with no silent option, and returns the MoveFile result.
     ''' </summary>
@@ -86,7 +86,7 @@ Module ArchiveManager
     End Function
 #End Region
 
-#Region "Delete Archiver"
+#Region "Delete Archive"
     ''' <summary>
     ''' silent only hides the message boxes; the return value is the DeleteFile result either way.
     ''' </summary>

@@ -1,4 +1,4 @@
-' Config.vb: Config Manager, Command design pattern for configuration changes
+' ConfigExe.vb: Config Manager, Command design pattern for configuration changes
 Imports System.Collections
 Imports System.Windows.Forms
 Module ConfigExe
@@ -174,9 +174,9 @@ Module ConfigExe
         Public Overrides Sub execute(form As frmMain)
             ' Only the INI file changes, never the form: CStr(show) ("True" or "False") is stored
             ' with the button text and "Toolbar", and the file is rewritten on every execute.
-            Dim IF_temp As New IniFile(iniFilePath, False)
-            IF_temp.ChangeValue(btn.Text, "Toolbar", CStr(show))
-            IF_temp.Save(iniFilePath)
+            Dim ini As New IniFile(iniFilePath, False)
+            ini.ChangeValue(btn.Text, "Toolbar", CStr(show))
+            ini.Save(iniFilePath)
         End Sub
     End Class
 #End Region

@@ -161,13 +161,13 @@ Public Class ExtractForm
         Try
             ' This uses the current combo text, which the user may have edited since picking a
             ' tree node.
-            Dim str As String = cboPath.Text & "\" & newName
+            Dim newFolder As String = cboPath.Text & "\" & newName
             Directory.CreateDirectory(cboPath.Text & "\" & newName)
             ' The tree is refreshed first so that the new folder exists as a node before it is
             ' expanded.
             FolderTree.RefreshTree(Nothing)
-            FolderTree.ExpandANode(str)
-            cboPath.Text = str
+            FolderTree.ExpandANode(newFolder)
+            cboPath.Text = newFolder
         Catch ex As Exception
             MsgBox("Could not create folder.", MsgBoxStyle.Critical, "Creating folder...")
         End Try

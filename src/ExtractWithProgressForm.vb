@@ -80,10 +80,10 @@ Public Class ExtractWithProgressForm : Inherits ProgressForm
                     Else
                         ' Mid(...,2) drops the first character of the parent path, so the folder
                         ' is taken relative to the destination.
-                        Dim frm As Xceed.FileSystem.AbstractFolder = folder.GetFolder(Mid(Item.File.ParentFolder.FullName, 2))
+                        Dim subFolder As Xceed.FileSystem.AbstractFolder = folder.GetFolder(Mid(Item.File.ParentFolder.FullName, 2))
                         ' Missing folders are created first so the copy has a target.
-                        If Not frm.Exists Then frm.Create()
-                        Item.File.CopyTo(m_events, Nothing, frm, False)
+                        If Not subFolder.Exists Then subFolder.Create()
+                        Item.File.CopyTo(m_events, Nothing, subFolder, False)
                     End If
                 ElseIf Me.OverwriteMode = frmExtractQuestion.ResultEnum.Cancel Then
                     Exit For

@@ -30,20 +30,19 @@ Public Class PrintFile
   End Sub
 
   Private Sub pd_PrintPage(ByVal sender As System.Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
-    Dim currentY As Single
+    Dim maxRows As Single
     Dim count As Integer
     Dim i As Integer
 
-    currentY = 60
+    maxRows = 60
     count = 0
     ' Mono's printer Graphics draws in points (1/72 inch), .NET's in hundredths of an inch.
     If Type.GetType("Mono.Runtime") IsNot Nothing Then ev.Graphics.ScaleTransform(0.72F, 0.72F)
     PrintPageMask(ev)
     Try
-      ' Printing resumes at the first file not yet printed. currentY holds 60 here and serves as
-      ' the row limit, so a page holds at most 60 files.
+      ' Printing resumes at the first file not yet printed; a page holds at most maxRows files.
       For i = NumberOfItemsPrinted To Files.Length - 1
-        If count < currentY Then
+        If count < maxRows Then
           Print(ev, Files(i), count)
           count = count + 1
         Else

@@ -2,12 +2,12 @@ Imports Microsoft.Win32
 
 Public Class Registers
 
-    Dim Reg1 As RegistryKey
-    Dim Reg2 As RegistryKey
+    Dim UserKey As RegistryKey
+    Dim FavoritesKey As RegistryKey
     Dim RegisterNameValues() As String
     'Sub New
     Sub New()
-        Reg1 = Registry.CurrentUser
+        UserKey = Registry.CurrentUser
         InitializeAttributes()
     End Sub
     'Sub InitializeAttributes
@@ -15,24 +15,24 @@ Public Class Registers
 
         ' CreateSubKey makes sure the key path exists before OpenRegister opens it; given the
         ' whole path, it leaves no handle open on the keys above.
-        Reg2 = Reg1.CreateSubKey("Software\WinZip\Favorites")
+        FavoritesKey = UserKey.CreateSubKey("Software\WinZip\Favorites")
         CloseRegister()
         OpenRegister()
     End Sub
     'Sub CloseRegister
     Private Sub CloseRegister()
 
-        Reg1.Close()
-        Reg2.Close()
+        UserKey.Close()
+        FavoritesKey.Close()
     End Sub
     'Sub OpenRegister
     Private Sub OpenRegister()
 
         ' The key is reopened for writing on each call, so the value names are read fresh before
         ' every change. The key opened before is closed first.
-        Reg2.Close()
-        Reg2 = Reg1.OpenSubKey("Software\WinZip\Favorites", True)
-        RegisterNameValues = Reg2.GetValueNames()
+        FavoritesKey.Close()
+        FavoritesKey = UserKey.OpenSubKey("Software\WinZip\Favorites", True)
+        RegisterNameValues = FavoritesKey.GetValueNames()
     End Sub
     'Function WriteFavorite
     Public Function WriteFavorite(ByVal DirectoryName As String) As Boolean
@@ -43,7 +43,7 @@ Public Class Registers
         If RegisterNameValues.Length > 0 Then
             For j As Integer = 0 To RegisterNameValues.Length - 1
                 ' A directory that is already stored returns False and writes nothing.
-                If (DirectoryName = Reg2.GetValue(RegisterNameValues(j))) Then
+                If (DirectoryName = FavoritesKey.GetValue(RegisterNameValues(j))) Then
                     MsgBox("Such directory already exists", MsgBoxStyle.Information, "Adding to favorite")
                     CloseRegister()
                     Return False
@@ -60,7 +60,7 @@ Public Class Registers
         End If
         i = i + 1
         NewRegisterName = "WIZDIR" + Str(i)
-        Reg2.SetValue(NewRegisterName, DirectoryName)
+        FavoritesKey.SetValue(NewRegisterName, DirectoryName)
         CloseRegister()
         Return True
     End Function
@@ -71,8 +71,8 @@ Public Class Registers
         If RegisterNameValues.Length > 0 Then
             For i As Integer = 0 To RegisterNameValues.Length - 1
                 ' Every value whose data matches is removed, not just the first.
-                If Reg2.GetValue(RegisterNameValues(i)) = FavoriteName Then
-                    Reg2.DeleteValue(RegisterNameValues(i))
+                If FavoritesKey.GetValue(RegisterNameValues(i)) = FavoriteName Then
+                    FavoritesKey.DeleteValue(RegisterNameValues(i))
                 End If
             Next i
         End If
@@ -88,7 +88,7 @@ Public Class Registers
         ReDim Favorites(RegisterNameValues.Length - 1)
         If RegisterNameValues.Length > 0 Then
             For i = 0 To RegisterNameValues.Length - 1
-                Favorites(i) = New String(Reg2.GetValue(RegisterNameValues(i)))
+                Favorites(i) = New String(FavoritesKey.GetValue(RegisterNameValues(i)))
             Next i
         End If
         CloseRegister()

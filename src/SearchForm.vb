@@ -213,13 +213,13 @@ Public Class SearchForm
 
     Private Sub ShowFiles(ByVal fileName As String)
         Try
-            Dim i As New ListViewItem(IO.Path.GetFileName(fileName), 0)
-            i.SubItems.Add(CStr(IO.File.GetLastWriteTime(fileName)))
-            i.SubItems.Add(IO.Path.GetDirectoryName(fileName))
+            Dim row As New ListViewItem(IO.Path.GetFileName(fileName), 0)
+            row.SubItems.Add(CStr(IO.File.GetLastWriteTime(fileName)))
+            row.SubItems.Add(IO.Path.GetDirectoryName(fileName))
 
             ' The count rises only when the row was added. A file whose date cannot be read is
             ' left out.
-            OnUiThread(Sub() Component.Items.AddRange(New ListViewItem() {i}))
+            OnUiThread(Sub() Component.Items.AddRange(New ListViewItem() {row}))
             filescount += 1
 
         Catch ex As Exception

@@ -20,7 +20,7 @@ Public Class SelectFilesToAdd
     ''' once every item has its icon, or once it finds the dialog closed. AfterNodeSelect waits on it
     ''' before replacing the list items.
     ''' </summary>
-    Private Shared Event1 As New System.Threading.ManualResetEvent(True)
+    Private Shared IconPassDone As New System.Threading.ManualResetEvent(True)
 
     ''' <summary>
     ''' Adds files to archiveFileName, a new archive or an open one; they go into folderInArchive,
@@ -232,13 +232,13 @@ Public Class SelectFilesToAdd
     End Sub
 
     Private Sub LoadLV1Images()
-        Dim thrSmall As System.Threading.Thread
-        Dim thrLargeImage As New Threading.ThreadStart(AddressOf DoLoadLv)
-        thrSmall = New System.Threading.Thread(thrLargeImage)
+        Dim iconThread As System.Threading.Thread
+        Dim iconPass As New Threading.ThreadStart(AddressOf DoLoadLv)
+        iconThread = New System.Threading.Thread(iconPass)
         ' The apartment state can only be set before Start is called.
-        thrSmall.SetApartmentState(Threading.ApartmentState.STA)
-        Event1.Reset()
-        thrSmall.Start()
+        iconThread.SetApartmentState(Threading.ApartmentState.STA)
+        IconPassDone.Reset()
+        iconThread.Start()
     End Sub
     Private Delegate Sub delDoLoadLv()
     Private Sub DoLoadLv()
@@ -254,9 +254,9 @@ Public Class SelectFilesToAdd
             For Each lvi In lv1.Items
                 lvi.ImageIndex = ExpTreeLib.SystemImageListManager.GetIconIndex(lvi.Tag, False)
             Next lvi
-            Event1.Set()
+            IconPassDone.Set()
         Catch ex As InvalidOperationException
-            Event1.Set()
+            IconPassDone.Set()
         End Try
     End Sub
     Private Sub AfterNodeSelect(ByVal pathName As String, ByVal CSI As CShItem) Handles ExpTree1.ExpTreeNodeSelected
@@ -273,9 +273,8 @@ Public Class SelectFilesToAdd
             SubItems = CSI.GetDirectories(False)
             Files = CSI.GetFiles
         End If
-        ' This is an item count, not a size in bytes.
-        Dim totSize As Integer = SubItems.Count + Files.Count
-        If totSize > 0 Then
+        Dim itemCount As Integer = SubItems.Count + Files.Count
+        If itemCount > 0 Then
             SubItems.Sort()
             Files.Sort()
 
@@ -283,12 +282,12 @@ Public Class SelectFilesToAdd
             sbr1.Panels(0).Text = pathName
             sbr1.Panels(1).Text = SubItems.Count & " Directories " & Files.Count & " Files"
 
-            Dim lvis As New ArrayList(totSize)
+            Dim lvis As New ArrayList(itemCount)
             lvis.AddRange(SubItems)
             lvis.AddRange(Files)
             ' Waits for any earlier icon pass to finish before the items it is walking are
             ' cleared. That pass runs on this thread, so the waiting lets it run.
-            Do Until Event1.WaitOne(10)
+            Do Until IconPassDone.WaitOne(10)
                 Application.DoEvents()
             Loop
             lv1.BeginUpdate()

@@ -17,7 +17,7 @@ Public Class ShellCompress
     Private testTime As Date
     Private LastSelectedCSI As CShItem
 
-    Private Shared Event1 As New ManualResetEvent(True)
+    Private Shared IconPassDone As New ManualResetEvent(True)
 
     Public Event finishedArchiving(ByVal file As String)
 

@@ -21,8 +21,8 @@ Public Class frmFavourites
         ' it would fall to Case Else and scan for "*.*".
         cbTypes.SelectedIndex = 0
         _searchForm = New SearchForm(getFilter, lvFavorites, Me)
-        Dim decode As New Registers
-        _searchForm.Directories = decode.GetFavorites
+        Dim favorites As New Registers
+        _searchForm.Directories = favorites.GetFavorites
         _searchForm.ScanDirectory()
         _searchForm.Dispose()
 
@@ -63,15 +63,15 @@ Public Class frmFavourites
     End Sub
     Private Sub lvFavorites_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvFavorites.DoubleClick
 
-        Dim decode As New Registers
+        Dim favorites As New Registers
         If WinZipOptionsForm.GetAutomatical Then
             MessageBox.Show("Was written in Fasvorites")
-            decode.WriteFavorite(lvFavorites.SelectedItems(0).SubItems(2).Text)
+            favorites.WriteFavorite(lvFavorites.SelectedItems(0).SubItems(2).Text)
         End If
 
         If WinZipOptionsForm.GetAsk Then
             If MessageBox.Show("Do you want to add the folder ", "EasyZip Wizard", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information) = DialogResult.Yes Then
-                decode.WriteFavorite(lvFavorites.SelectedItems(0).SubItems(2).Text)
+                favorites.WriteFavorite(lvFavorites.SelectedItems(0).SubItems(2).Text)
             End If
         End If
 

@@ -261,22 +261,22 @@ Public Class frmJob
             cboStep3FolderInfo.Enabled = True
         End If
 
-        Dim s As String = ""
+        Dim extension As String = ""
         Select Case cboStep3ArchiveType.SelectedIndex
             Case 0
-                s = ".zip"
+                extension = ".zip"
             Case 1
-                s = ".tar"
+                extension = ".tar"
             Case 2
-                s = ".gz"
+                extension = ".gz"
                 cboStep3FolderInfo.SelectedIndex = 0
         End Select
-        Dim s1 As String = txtStep3ArchiveFileName.Text
+        Dim fileName As String = txtStep3ArchiveFileName.Text
         ' Only the extension is replaced, and any folder part is dropped: "C:\x\backup.zip"
         ' becomes "backup.tar". A dotted name loses its last part: "my.backup" becomes "my.tar".
-        s1 = System.IO.Path.GetFileNameWithoutExtension(s1)
-        s1 += s
-        txtStep3ArchiveFileName.Text = s1
+        fileName = System.IO.Path.GetFileNameWithoutExtension(fileName)
+        fileName += extension
+        txtStep3ArchiveFileName.Text = fileName
 
     End Sub
 

@@ -13,7 +13,7 @@ Public Class frmJobSchedule
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim Cnt As Integer
-        Dim Val As Integer = 1
+        Dim Bit As Integer = 1
         Dim cbs() As CheckBox
         With JobData
             .ScheduleType = cboType.SelectedIndex
@@ -26,14 +26,14 @@ Public Class frmJobSchedule
             ' Weekdays pack into a bitmask from Monday = 1 to Sunday = 64; e.g. Monday, Wednesday
             ' and Friday give 1 + 4 + 16 = 21. Load decodes in the same order.
             cbs = New CheckBox() {cbMonday, cbTuesday, cbWednesday, cbThursday, cbFriday, cbSaturday, cbSunday}
-            Val = 1
+            Bit = 1
             .ScheduleWeekDays = 0
 
             For Cnt = 0 To cbs.Length - 1
                 If cbs(Cnt).Checked Then
-                    .ScheduleWeekDays += Val
+                    .ScheduleWeekDays += Bit
                 End If
-                Val *= 2
+                Bit *= 2
             Next
 
             .ScheduleMonthlyOnDay = rbDay.Checked
@@ -46,14 +46,14 @@ Public Class frmJobSchedule
             ' Months pack the same way, January = 1 to December = 2048; e.g. March and June give 4
             ' + 32 = 36.
             cbs = New CheckBox() {cbJan, cbFeb, cbMar, cbApr, cbMay, cbJun, cbJul, cbAug, cbSep, cbOct, cbNov, cbDec}
-            Val = 1
+            Bit = 1
             .ScheduleMonthlyMonths = 0
 
             For Cnt = 0 To cbs.Length - 1
                 If cbs(Cnt).Checked Then
-                    .ScheduleMonthlyMonths += Val
+                    .ScheduleMonthlyMonths += Bit
                 End If
-                Val *= 2
+                Bit *= 2
             Next
         End With
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -61,7 +61,7 @@ Public Class frmJobSchedule
 
     Private Sub frmJobSchedule_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Cnt As Integer
-        Dim Val As Integer = 1
+        Dim Bit As Integer = 1
         Dim cbs() As CheckBox
         With JobData
             ' This raises SelectedIndexChanged, which shows the matching group box.
@@ -72,10 +72,10 @@ Public Class frmJobSchedule
             nudDays.Value = .ScheduleDays
 
             cbs = New CheckBox() {cbMonday, cbTuesday, cbWednesday, cbThursday, cbFriday, cbSaturday, cbSunday}
-            Val = 1
+            Bit = 1
             For Cnt = 0 To cbs.Length - 1
-                cbs(Cnt).Checked = Not ((.ScheduleWeekDays And Val) = 0)
-                Val *= 2
+                cbs(Cnt).Checked = Not ((.ScheduleWeekDays And Bit) = 0)
+                Bit *= 2
             Next
 
             rbDay.Checked = .ScheduleMonthlyOnDay
@@ -85,10 +85,10 @@ Public Class frmJobSchedule
             cboMonthlyWeekDay.SelectedIndex = .ScheduleMonthlyWeekDay
 
             cbs = New CheckBox() {cbJan, cbFeb, cbMar, cbApr, cbMay, cbJun, cbJul, cbAug, cbSep, cbOct, cbNov, cbDec}
-            Val = 1
+            Bit = 1
             For Cnt = 0 To cbs.Length - 1
-                cbs(Cnt).Checked = Not ((.ScheduleMonthlyMonths And Val) = 0)
-                Val *= 2
+                cbs(Cnt).Checked = Not ((.ScheduleMonthlyMonths And Bit) = 0)
+                Bit *= 2
             Next
         End With
     End Sub

@@ -250,9 +250,9 @@ Partial Public Class frmMain
             Dim SelectedFiles As System.Collections.ArrayList
             Dim ArchiveFiles As System.Collections.ArrayList
             Dim TempWorkDlg As ArchiverWithProgressForm
-            Dim archiveEntryStr As String
+            Dim archiveEntryIndex As Integer
             Dim FileNameDT As System.DateTime = System.DateTime.Now
-            Dim i, j, intTmp As Integer
+            Dim i, j, DrivePos As Integer
             Dim TargetArchive As Xceed.FileSystem.AbstractFolder
             Dim RootPath As String
             ' Every suffix except aNone starts with a space. aDateTime at 9:05:07 gives " 090507",
@@ -401,10 +401,10 @@ Partial Public Class frmMain
                     End If
 
                     'the pattern of the resulting path is X:\A\B\C\file.ext
-                    intTmp = RelativePath.IndexOf(":\")
+                    DrivePos = RelativePath.IndexOf(":\")
                     ' Drops the drive part, so "C:\A\B" becomes "A\B".
-                    If intTmp >= 0 Then
-                        RelativePath = RelativePath.Substring(intTmp + 2)
+                    If DrivePos >= 0 Then
+                        RelativePath = RelativePath.Substring(DrivePos + 2)
                     End If
                     ' This key must match an entry FullName exactly. If it does not, the file
                     ' counts as new and is added.
@@ -412,9 +412,9 @@ Partial Public Class frmMain
                     'now that we have the relative path, check if the file is in the archive
                     If archiveEntriesNames.Count > 0 AndAlso archiveEntriesNames.ContainsKey(RelativePath) Then
                         'the file is in the archive, compare the dates
-                        archiveEntryStr = archiveEntriesNames.Item(RelativePath)
+                        archiveEntryIndex = archiveEntriesNames.Item(RelativePath)
                         'If the file is not in the archive or
-                        If DateTime.Compare(archiveEntries(archiveEntryStr).LastWriteDateTime, _
+                        If DateTime.Compare(archiveEntries(archiveEntryIndex).LastWriteDateTime, _
                                             (New System.IO.FileInfo(Folder)).LastWriteTime) < 0 Then
                             ' Only a file strictly newer than its archive entry is added; an equal
                             ' or older one is skipped.
@@ -673,14 +673,14 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RescheduleJob(ByVal Job As JobDataStruct, Optional ByVal justRun As Boolean = False)
-        Dim NextRunTime As Date = New Date(0), dtNow As Date
+        Dim NextRunTime As Date = New Date(0), BaseTime As Date
         ' A zero start time means the job was never scheduled, so the next run is counted from
         ' now. A start time that is due or past, or that a job has just been run for, becomes the
         ' base for the next run. Any other start time still in the future is left unchanged.
         If Job.NextStartTime.Ticks = 0 Then
-            dtNow = Date.Now
+            BaseTime = Date.Now
         ElseIf justRun OrElse Date.Compare(Date.Now, Job.NextStartTime) >= 0 Then
-            dtNow = Job.NextStartTime
+            BaseTime = Job.NextStartTime
         Else
             Return
         End If
@@ -689,12 +689,12 @@ Partial Public Class frmMain
                 'If the job is not scheduled, set the next start time equal to zero
                 '(path already done when creating the data structure
             Else 'Get the next start time for each kind of schedule
-                Dim daysSkip, MinutesSkip, DOW, DOM, MinutesOffset, WeekDay As Integer
+                Dim StartHour, MonthIndex, DOW, DOM, MinutesOffset, WeekDay As Integer
                 Dim _nextRun As Date
                 Dim ts As TimeSpan 'This is used to do additions/subtractions of time
                 'Calculate the hour/min the job must run daily/weekly/monthly
                 'Is done here only to make a little more simple the code...!
-                daysSkip = .ScheduleTime \ 2 'Calculate the hour the job must start
+                StartHour = .ScheduleTime \ 2 'Calculate the hour the job must start
                 ' ScheduleTime counts half-hours from midnight. The hour is ScheduleTime \ 2, and
                 ' odd values add 30 minutes, so 19 means 9:30.
                 MinutesOffset = 30 * (.ScheduleTime Mod 2) 'Calculate the min the job must start
@@ -702,41 +702,41 @@ Partial Public Class frmMain
                     Case JobDataStruct.ScheduleTypeEnum.sDaily
                         'Reset to start of day
                         'add days
-                        ts = New TimeSpan(.ScheduleDays, -dtNow.Hour, -dtNow.Minute, -dtNow.Second)
-                        _nextRun = dtNow.Add(ts)
+                        ts = New TimeSpan(.ScheduleDays, -BaseTime.Hour, -BaseTime.Minute, -BaseTime.Second)
+                        _nextRun = BaseTime.Add(ts)
                         'add the hour/min the task must start
-                        ts = New TimeSpan(daysSkip, MinutesOffset, 0)
+                        ts = New TimeSpan(StartHour, MinutesOffset, 0)
                         _nextRun = _nextRun.Add(ts)
                         ' Adds whole days until the run is not before the base time, so a start
                         ' hour that has already passed falls on a later day.
-                        Do While Date.Compare(_nextRun, dtNow) < 0 'Synchronize with the current time if the time is already passed for the current day
+                        Do While Date.Compare(_nextRun, BaseTime) < 0 'Synchronize with the current time if the time is already passed for the current day
                             _nextRun = _nextRun.AddDays(1)
                         Loop
                         NextRunTime = _nextRun
                     Case JobDataStruct.ScheduleTypeEnum.sWeekly
                         ' When today's start time has been reached, the search begins tomorrow so
                         ' the run just made is not picked again.
-                        If dtNow.Hour * 60 + dtNow.Minute >= daysSkip * 60 + MinutesOffset Then
+                        If BaseTime.Hour * 60 + BaseTime.Minute >= StartHour * 60 + MinutesOffset Then
                             'First add one day in case that  the current day has  a begin time for
                             'the scheduled operation, but the current time is already  greater than
                             'the begin time
                             ts = New TimeSpan(1, 0, 0, 0)
-                            dtNow = dtNow.Add(ts)
+                            BaseTime = BaseTime.Add(ts)
                         End If
                         'reset start of week
-                        ts = New TimeSpan(daysSkip - dtNow.Hour, MinutesOffset - dtNow.Minute, -dtNow.Second)
-                        dtNow = dtNow.Add(ts)
+                        ts = New TimeSpan(StartHour - BaseTime.Hour, MinutesOffset - BaseTime.Minute, -BaseTime.Second)
+                        BaseTime = BaseTime.Add(ts)
                         DOW = 0
                         Do 'Must be synchronized with the time "begin"
                             ' Maps DayOfWeek so Monday is 0 and Sunday is 6. ScheduleWeekDays uses
                             ' bit 2^WeekDay, so Wednesday is bit value 4.
-                            WeekDay = (CType(dtNow.DayOfWeek, Integer) + 6) Mod 7
+                            WeekDay = (CType(BaseTime.DayOfWeek, Integer) + 6) Mod 7
                             If (Int(2 ^ (WeekDay)) And .ScheduleWeekDays) = Int(2 ^ (WeekDay)) Then
-                                NextRunTime = dtNow
+                                NextRunTime = BaseTime
                                 Exit Do
                             Else
                                 ts = New TimeSpan(1, 0, 0, 0) 'Add one day
-                                dtNow = dtNow.Add(ts)
+                                BaseTime = BaseTime.Add(ts)
                             End If
                             DOW += 1
                         Loop While DOW <= 13
@@ -747,27 +747,27 @@ Partial Public Class frmMain
                             ' month. The first pass keeps the real base time, so a run already
                             ' past in the current month is rejected below.
                             If DOM > 0 Then 'Go to the next month
-                                dtNow = dtNow.AddMonths(1)
-                                ts = New TimeSpan(dtNow.Day - 1, dtNow.Hour, dtNow.Minute, dtNow.Second)
-                                dtNow = dtNow.Subtract(ts)
+                                BaseTime = BaseTime.AddMonths(1)
+                                ts = New TimeSpan(BaseTime.Day - 1, BaseTime.Hour, BaseTime.Minute, BaseTime.Second)
+                                BaseTime = BaseTime.Subtract(ts)
                             End If
                             'The date must only be on the next month because the loop is at most two
                             'iterations, if the next month does not match the requisite then it is
                             'not a valid time
-                            ts = New TimeSpan(dtNow.Day - 1, dtNow.Hour, dtNow.Minute, dtNow.Second)
-                            _nextRun = dtNow.Subtract(ts)
-                            ts = New TimeSpan(daysSkip, MinutesOffset, 0)
+                            ts = New TimeSpan(BaseTime.Day - 1, BaseTime.Hour, BaseTime.Minute, BaseTime.Second)
+                            _nextRun = BaseTime.Subtract(ts)
+                            ts = New TimeSpan(StartHour, MinutesOffset, 0)
                             _nextRun = _nextRun.Add(ts)
-                            MinutesSkip = dtNow.Month - 1
+                            MonthIndex = BaseTime.Month - 1
                             ' Month bits follow 2^(Month - 1), so March is bit value 4.
-                            If (Int(2 ^ MinutesSkip) And .ScheduleMonthlyMonths) = Int(2 ^ MinutesSkip) Then
+                            If (Int(2 ^ MonthIndex) And .ScheduleMonthlyMonths) = Int(2 ^ MonthIndex) Then
                                 If .ScheduleMonthlyOnDay Then
                                     ' ScheduleMonthlyDay is one-based from the first of the month.
                                     ' A day that spills past the month end fails the month check
                                     ' below and that month is skipped, so day 31 never runs in
                                     ' April.
                                     _nextRun = _nextRun.AddDays(.ScheduleMonthlyDay - 1)
-                                    If Date.Compare(_nextRun, dtNow) > 0 AndAlso _nextRun.Month = dtNow.Month Then
+                                    If Date.Compare(_nextRun, BaseTime) > 0 AndAlso _nextRun.Month = BaseTime.Month Then
                                         NextRunTime = _nextRun
                                         Exit Do
                                     End If
@@ -783,8 +783,8 @@ Partial Public Class frmMain
                                     For DOW = 1 To .ScheduleMonthlyDayOrder
                                         _nextRun = _nextRun.AddDays(7)
                                     Next
-                                    If Date.Compare(_nextRun, dtNow) > 0 AndAlso _
-                                            _nextRun.Month = dtNow.Month Then
+                                    If Date.Compare(_nextRun, BaseTime) > 0 AndAlso _
+                                            _nextRun.Month = BaseTime.Month Then
                                         NextRunTime = _nextRun
                                         Exit Do
                                     End If

@@ -194,7 +194,7 @@ Public Module Ui
     ''' done; a folder picked before then would wait on that pass while the pass waits on the loop.
     ''' </summary>
     Public Sub Settle()
-        Dim iconsDone As Threading.ManualResetEvent = CType(GetType(Archiver.SelectFilesToAdd).GetField("Event1", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Threading.ManualResetEvent)
+        Dim iconsDone As Threading.ManualResetEvent = CType(GetType(Archiver.SelectFilesToAdd).GetField("IconPassDone", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Threading.ManualResetEvent)
         For i As Integer = 1 To 500
             Pump()
             If iconsDone.WaitOne(10) Then Exit For
