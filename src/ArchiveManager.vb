@@ -53,10 +53,8 @@ Module ArchiveManager
 
 #Region "Create shortcut"
     Sub CreateShortCut(shortCutPath As String, archiveForShortCut As String)
-        Dim shell As Object = New Object, sc As Object = New Object
-        Dim path As String = New String("")
+        Dim shell As Object, sc As Object
         shell = CreateObject("WScript.Shell")
-        path = shell.SpecialFolders("Desktop")
         ' The .lnk name is shortCutPath up to the dot of its extension, e.g. "C:\a\data.zip" gives
         ' "C:\a\data.lnk"; a name with no extension keeps all of it.
         Dim dot As Integer = shortCutPath.LastIndexOf(".")

@@ -67,7 +67,7 @@ Partial Public Class ArchiverWithProgressForm
             '-1 default 
             '0 for zip
             ' With -1 the type comes from the name, so only a .zip name loads a zip.
-            If (archiveAttributes.ArchiveType = -1 AndAlso ArchiveModule.GetArchiveType(archiveName) = ArchiveModule.ArchiveTypeEnum.Zip) Or archiveAttributes.ArchiveType = 0 Then ' zip loaded
+            If (archiveAttributes.ArchiveType = -1 AndAlso ArchiveModule.GetArchiveType(archiveName) = ArchiveModule.ArchiveTypeEnum.Zip) Or archiveAttributes.ArchiveType = ArchiveModule.ArchiveTypeEnum.Zip Then ' zip loaded
                 zip = ArchiveModule.OpenArchiveFile(archiveName, archiveAttributes.ArchiveType)
                 Dim ZipArchive As ZipArchive = CType(zip, ZipArchive)
                 ZipArchive.TempFolder = New DiskFolder(tempFolder)
@@ -302,17 +302,16 @@ Partial Public Class ArchiverWithProgressForm
                     Recursive2 = False
                 Else
                     Try
-                        Dim fi As New System.IO.FileInfo(Name)
                         Recursive2 = (Recursive AndAlso (System.IO.File.GetAttributes(Name) And IO.FileAttributes.Directory) = IO.FileAttributes.Directory)
                     Catch
                         Recursive2 = Recursive
                     End Try
 
                 End If
-                ' 0 copies and 1 moves, so the source files are removed. Any other value adds
-                ' nothing.
+                ' add copies the files and move moves them, removing the sources. Any other value
+                ' adds nothing.
                 Select Case archiveAttributes.CompressionActionProperty
-                    Case 0
+                    Case NETLock.ZipActionEnum.add
 
                         Entry.CopyFilesTo(m_events, _
                         "Zipping", _
@@ -320,7 +319,7 @@ Partial Public Class ArchiverWithProgressForm
                         Recursive2, _
                         True, System.IO.Path.GetFileName(Name))
 
-                    Case 1
+                    Case NETLock.ZipActionEnum.move
                         Entry.MoveFilesTo(m_events, _
                          "Zipping", _
                          ArchivedFolder, _
@@ -394,7 +393,7 @@ Partial Public Class ArchiverWithProgressForm
             Me.setInfo(e.CurrentItem.FullName)
             '*************************************
             '*************************************
-            Me.FileProgress.Value = CType(e.AllItems.Percent, Integer)
+            Me.FileProgress.Value = e.AllItems.Percent
             '*************************************
         End If
     End Sub

@@ -162,7 +162,7 @@ Public Class ExtractForm
             ' This uses the current combo text, which the user may have edited since picking a
             ' tree node.
             Dim newFolder As String = cboPath.Text & "\" & newName
-            Directory.CreateDirectory(cboPath.Text & "\" & newName)
+            Directory.CreateDirectory(newFolder)
             ' The tree is refreshed first so that the new folder exists as a node before it is
             ' expanded.
             FolderTree.RefreshTree(Nothing)

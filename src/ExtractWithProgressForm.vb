@@ -249,8 +249,7 @@ Public Class ExtractWithProgressForm : Inherits ProgressForm
         System.Windows.Forms.Application.DoEvents()
         MyBase.setCurrentFile(ArchiverAttributes.ArchiveNameProperty)
         setInfo(e.CurrentItem.FullName)
-        Dim OverallTotal As Long = ZipContentsItem.GetSize
-        Me.FileProgress.Value = CType(e.AllFilesBytes.Percent, Integer)
+        Me.FileProgress.Value = e.AllFilesBytes.Percent
         Try
             ' A zero total size would make the percentage a division by zero.
             If ZipContentsItem.GetSize > 0 Then

@@ -107,15 +107,13 @@ Public Class PrintFile
     Dim params As String()
     Dim xPositions As Integer()
     Dim i As Integer
-    Dim k As AbstractFile
     Dim currentY As Single
 
-    k = File
     ' Each row is one Arial 10 line below the last, so row 0 lies on the top margin. One font
     ' serves the row and is then disposed.
     Dim rowFont As New System.Drawing.Font("Arial", 10, FontStyle.Regular)
     currentY = ev.MarginBounds.Top + (count * (rowFont.GetHeight(ev.Graphics)))
-    params = New String() {ControlFileLength((CType(File, FileSystemItem).Name)), Convert.ToString(CType(File, FileSystemItem).LastWriteDateTime), Convert.ToString(File.Size), GetCompressedPercents(k)}
+    params = New String() {ControlFileLength(File.Name), Convert.ToString(File.LastWriteDateTime), Convert.ToString(File.Size), GetCompressedPercents(File)}
     xPositions = New Integer() {ev.MarginBounds.Left, ev.MarginBounds.Left + 400, ev.MarginBounds.Left + 550, ev.MarginBounds.Left + 650}
 
     For i = 0 To params.Length - 1

@@ -62,9 +62,7 @@ Public Class SearchForm
         End If
 
         If rbSDisk.Checked Then
-            Dim tmp(0) As String
-            tmp(0) = cbDrive.Items(cbDrive.SelectedIndex).ToString
-            dir = tmp
+            dir = New String() {cbDrive.Items(cbDrive.SelectedIndex).ToString}
         End If
 
         ' This is reset on every search, so only the favourites option scans top-level folders

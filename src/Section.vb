@@ -27,8 +27,7 @@ Public Class Section
   ''' The hash uses Name alone, so sections that Equals treats as equal always hash alike.
   ''' </summary>
   Public Overrides Function GetHashCode() As Integer
-    Dim str As String = Name
-    Return str.GetHashCode
+    Return Name.GetHashCode
   End Function
 
 End Class

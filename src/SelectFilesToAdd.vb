@@ -153,30 +153,26 @@ Public Class SelectFilesToAdd
     End Sub
 
     Private Sub CompressionMethodAndLevelAttributes()
-        ' Both start at 9 and keep that value when neither list has a selection.
-        Dim MethodLevel As Xceed.Compression.CompressionLevel = 9
-        Dim MethodType As Xceed.Compression.CompressionMethod = 9
+        ' Both keep their starting value when neither list has a selection.
+        Dim MethodLevel As Xceed.Compression.CompressionLevel = Xceed.Compression.CompressionLevel.Highest
+        Dim MethodType As Xceed.Compression.CompressionMethod = Xceed.Compression.CompressionMethod.Deflated64
 
         Select Case cbCompressionMethod.SelectedIndex
             Case 0
-                ' deflated
-                MethodType = 8
+                MethodType = Xceed.Compression.CompressionMethod.Deflated
             Case 1
-                ' BZip2
-                MethodType = 12
+                MethodType = Xceed.Compression.CompressionMethod.BZip2
             Case 2
-                ' BWT
-                MethodType = 18
+                MethodType = Xceed.Compression.CompressionMethod.BWT
             Case 3
-                ' PPMd
-                MethodType = 98
+                MethodType = Xceed.Compression.CompressionMethod.PPMd
 
         End Select
-        ' Indices 0 and 1 both give Highest. Only index 0 switches deflated (8) to 9.
+        ' Indices 0 and 1 both give Highest. Only index 0 switches Deflated to Deflated64.
         Select Case cbCompression.SelectedIndex
             Case 0
                 MethodLevel = Xceed.Compression.CompressionLevel.Highest
-                If MethodType = 8 Then MethodType = 9 ' use the enhanced deflate when max
+                If MethodType = Xceed.Compression.CompressionMethod.Deflated Then MethodType = Xceed.Compression.CompressionMethod.Deflated64 ' use the enhanced deflate when max
             Case 1
                 MethodLevel = Xceed.Compression.CompressionLevel.Highest
             Case 2
@@ -295,7 +291,6 @@ Public Class SelectFilesToAdd
             Dim o As Object
             Dim CSI2 As CShItem
             Dim lvi As ListViewItem
-            Dim lvsi As ListViewItem.ListViewSubItem
             For Each o In lvis
                 CSI2 = CType(o, CShItem)
                 lvi = New ListViewItem(CSI2.DisplayName)
@@ -304,20 +299,20 @@ Public Class SelectFilesToAdd
                         ' Sizes above 1024 bytes are shown in KB; for example, 5120 bytes shows as
                         ' "5 KB".
                         If CSI2.Length > 1024 Then
-                            lvsi = .SubItems.Add(Format(CSI2.Length / 1024, "#,### KB"))
+                            .SubItems.Add(Format(CSI2.Length / 1024, "#,### KB"))
                         Else
-                            lvsi = .SubItems.Add(Format(CSI2.Length, "##0 Bytes"))
+                            .SubItems.Add(Format(CSI2.Length, "##0 Bytes"))
                         End If
                     Else
-                        lvsi = .SubItems.Add("")
+                        .SubItems.Add("")
                     End If
-                    lvsi = .SubItems.Add(CSI2.TypeName)
+                    .SubItems.Add(CSI2.TypeName)
                     If CSI2.IsDisk Then
-                        lvsi = .SubItems.Add("")
+                        .SubItems.Add("")
                     ElseIf CSI2.LastWriteTime = testTime Then
-                        lvsi = .SubItems.Add("")
+                        .SubItems.Add("")
                     Else
-                        lvsi = .SubItems.Add(CSI2.LastWriteTime)
+                        .SubItems.Add(CSI2.LastWriteTime)
                     End If
                     .Tag = CSI2
                 End With

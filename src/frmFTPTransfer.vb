@@ -147,7 +147,7 @@ Public Class frmFTPTransfer
         ' ProgressBar.Value throws above its Maximum of 100.
         If Not e.CurrentItem Is Nothing And e.AllItems.Percent <= 100 Then
             Application.DoEvents()
-            Me.pbProgress.Value = CInt(e.AllItems.Percent)
+            Me.pbProgress.Value = e.AllItems.Percent
         End If
     End Sub
 

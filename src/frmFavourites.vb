@@ -42,20 +42,15 @@ Public Class frmFavourites
     Private Function getFilter() As String()
         Select Case cbTypes.SelectedIndex
             Case 0
-                Dim jfd() As String = New String() {"*.zip"}
-                Return jfd
+                Return New String() {"*.zip"}
             Case 1
-                Dim jfd() As String = New String() {"*.tar"}
-                Return jfd
+                Return New String() {"*.tar"}
             Case 2
-                Dim jfd() As String = New String() {"*.gz"}
-                Return jfd
+                Return New String() {"*.gz"}
             Case 3
-                Dim jfd() As String = New String() {"*.zip", "*.tar", "*.gz"}
-                Return jfd
+                Return New String() {"*.zip", "*.tar", "*.gz"}
             Case Else
-                Dim jfd() As String = New String() {"*.*"}
-                Return jfd
+                Return New String() {"*.*"}
         End Select
     End Function
     Private Sub lvFavorites_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvFavorites.Click

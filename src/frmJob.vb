@@ -31,12 +31,6 @@ Public Class frmJob
                 chkStep2Newer.Checked = .AddNewer
 
                 cboStep3ArchiveType.SelectedIndex = .ArchiveType
-                cboStep3FileNameAppend.SelectedIndex = .FileNameAppend
-                cboStep3FolderInfo.SelectedIndex = .FolderInfo
-                cboStep3CompressionMethod.SelectedIndex = .CompressionMethod
-                cboStep3Compression.SelectedIndex = .CompressionLevel
-
-                cboStep3ArchiveType.SelectedIndex = .ArchiveType
                 ' The archive type handler rewrites the file name box to carry the type's
                 ' extension. Assigning the stored name after the type shows it exactly as saved.
                 txtStep3ArchiveFileName.Text = .ArchiveName
@@ -85,12 +79,6 @@ Public Class frmJob
             .ResetArchiveAttr = chkStep2ResetAttrs.Checked
             .AddAttrSet = chkStep2HaveAttr.Checked
             .AddNewer = chkStep2Newer.Checked
-
-            .ArchiveType = cboStep3ArchiveType.SelectedIndex
-            .FileNameAppend = cboStep3FileNameAppend.SelectedIndex
-            .FolderInfo = cboStep3FolderInfo.SelectedIndex
-            .CompressionMethod = cboStep3CompressionMethod.SelectedIndex
-            .CompressionLevel = cboStep3Compression.SelectedIndex
 
             .ArchiveType = cboStep3ArchiveType.SelectedIndex
             .ArchiveName = txtStep3ArchiveFileName.Text

@@ -36,7 +36,6 @@ Public Class frmJobSchedule
                 Bit *= 2
             Next
 
-            .ScheduleMonthlyOnDay = rbDay.Checked
             .ScheduleMonthlyOnDay = Not rbOrder.Checked
             .ScheduleMonthlyDay = Convert.ToInt32(nudMonthlyDays.Value)
             .ScheduleMonthlyDayOrder = cboMonthlyOrder.SelectedIndex

@@ -673,7 +673,7 @@ Partial Public Class frmMain
             ' launchedFiles maps each started process to its temporary path. A file that cannot be
             ' deleted stays, and the error is ignored.
             Dim tmpPath As String = CType(launchedFiles.Item(sender), String)
-            System.IO.File.Delete(ArchiveManager.DeleteF(tmpPath))
+            ArchiveManager.DeleteF(tmpPath)
         Catch ex As Exception
             'just ignore...
         End Try

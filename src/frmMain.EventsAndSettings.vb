@@ -27,8 +27,6 @@ Partial Public Class frmMain
         Try
             arcFile = GetArchivedFile(New DiskFile(GetPath(Archive.HostedFullName)), _
                 archiveOffset & "\" & lwFiles.SelectedItems(0).text)
-            arcFile = GetArchivedFile(New DiskFile(GetPath(Archive.HostedFullName)), _
-                archiveOffset & "\" & lwFiles.SelectedItems(0).text)
             If Not IsEncrypted(arcFile) Then
                 pwd = ""
                 UnzipFile(arcFile, tempFolder)
@@ -540,7 +538,7 @@ Partial Public Class frmMain
 
         Me.InitializeHash(hash, droppedFiles)
 
-        properties.SetAttributes(9, 9, 0, GetPath(Archive.HostedFullName), _
+        properties.SetAttributes(Xceed.Compression.CompressionLevel.Highest, Xceed.Compression.CompressionMethod.Deflated64, NETLock.ZipActionEnum.add, GetPath(Archive.HostedFullName), _
                                   hash, False, 0, False)
 
         ' Files are stored with relative paths, placed under the folder currently browsed in the

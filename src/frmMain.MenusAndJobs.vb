@@ -486,38 +486,38 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Method codes 0 to 3 pick Deflated, BZip2, the raw value 18 and PPMd, and any other code
+    ''' Method codes 0 to 3 pick Deflated, BZip2, BWT and PPMd, and any other code
     ''' keeps Deflated64. Level codes 0 to 4 run from highest to none, and any other code keeps
     ''' Highest.
     ''' </summary>
     Private Sub CompressionMethodAndLevelAttributes(ByVal _method As Integer, ByVal _level As Integer, ByRef arcData As ArchiverAttributes)
         Dim ZipCompressLevel As Xceed.Compression.CompressionLevel = CompressionLevel.Highest
-        Dim ZipCompressMethod As Xceed.Compression.CompressionMethod = CType(CompressionMethod.Deflated64, CompressionMethod)
+        Dim ZipCompressMethod As Xceed.Compression.CompressionMethod = CompressionMethod.Deflated64
         Select Case _method
             Case 0
-                ZipCompressMethod = CType(CompressionMethod.Deflated, CompressionMethod)
+                ZipCompressMethod = CompressionMethod.Deflated
             Case 1
-                ZipCompressMethod = CType(CompressionMethod.BZip2, CompressionMethod)
+                ZipCompressMethod = CompressionMethod.BZip2
             Case 2
-                ZipCompressMethod = CType(18, CompressionMethod)
+                ZipCompressMethod = CompressionMethod.BWT
             Case 3
-                ZipCompressMethod = CType(CompressionMethod.PPMd, CompressionMethod)
+                ZipCompressMethod = CompressionMethod.PPMd
         End Select
         Select Case _level
             Case 0
-                ZipCompressLevel = CType(CompressionLevel.Highest, CompressionLevel)
+                ZipCompressLevel = CompressionLevel.Highest
                 ' Level 0 differs from level 1 only by switching Deflated to Deflated64.
-                If ZipCompressMethod = CType(CompressionMethod.Deflated, CompressionMethod) Then
-                    ZipCompressMethod = CType(CompressionMethod.Deflated64, CompressionMethod)
+                If ZipCompressMethod = CompressionMethod.Deflated Then
+                    ZipCompressMethod = CompressionMethod.Deflated64
                 End If
             Case 1
-                ZipCompressLevel = CType(CompressionLevel.Highest, CompressionLevel)
+                ZipCompressLevel = CompressionLevel.Highest
             Case 2
-                ZipCompressLevel = CType(CompressionLevel.Normal, CompressionLevel)
+                ZipCompressLevel = CompressionLevel.Normal
             Case 3
-                ZipCompressLevel = CType(CompressionLevel.Lowest, CompressionLevel)
+                ZipCompressLevel = CompressionLevel.Lowest
             Case 4
-                ZipCompressLevel = CType(CompressionLevel.None, CompressionLevel)
+                ZipCompressLevel = CompressionLevel.None
         End Select
         SetMethodAndLevel(ZipCompressLevel, ZipCompressMethod, arcData)
     End Sub

@@ -465,7 +465,6 @@ Public Class frmMultiExtract
         System.Windows.Forms.Application.DoEvents()
         lbCurrentF.Text = "Current File: " & e.CurrentItem.FullName
 
-        Dim totalProgress As Long = ZipContentsItem.GetSize
         Me.ProgressCurrentFile.Value = e.AllFilesBytes.Percent
         Try
             If ZipContentsItem.GetSize > 0 Then
