@@ -288,7 +288,7 @@ Partial Public Class frmMain
     Private Sub UpdateFileList()
         Archive.Refresh()
 
-        Dim tempFolder As Xceed.FileSystem.AbstractFolder
+        Dim shownFolder As Xceed.FileSystem.AbstractFolder
         Dim listItem As ListViewItem
         Dim offset As String = GetArchiveOffset()
 
@@ -298,11 +298,11 @@ Partial Public Class frmMain
         imglFilesLargeIcons.Images.Clear()
         fileIndex = 0
         folders = New Collection
-        tempFolder = Nothing
+        shownFolder = Nothing
         Try
             ' If the folder cannot be read, CloseArchive sets Archive to Nothing, which skips the
             ' listing below.
-            tempFolder = GetArchivedFolder(New Xceed.FileSystem.DiskFile(GetPath(Archive.HostedFullName)), offset)
+            shownFolder = GetArchivedFolder(New Xceed.FileSystem.DiskFile(GetPath(Archive.HostedFullName)), offset)
         Catch ex As Exception
             MsgBox("The archive seems to be corupted", MsgBoxStyle.Critical, Nothing)
             CloseArchive()
@@ -314,7 +314,7 @@ Partial Public Class frmMain
             Dim subFolder As Xceed.FileSystem.AbstractFolder
             Try
                 If offset <> "?" Then
-                    items = tempFolder.GetFolders(False, New Xceed.FileSystem.NameFilter("*", Xceed.FileSystem.FilterScope.Folder))
+                    items = shownFolder.GetFolders(False, New Xceed.FileSystem.NameFilter("*", Xceed.FileSystem.FilterScope.Folder))
 
                     ' The "..." row uses the folder images and is added only below the root.
                     imglFilesSmallIcons.Images.Add(tempImages.Images(0))
@@ -370,7 +370,7 @@ Partial Public Class frmMain
                     Next
 
                     If offset <> "?" Then
-                        items = tempFolder.GetFiles(archiveEvents, Nothing, False)
+                        items = shownFolder.GetFiles(archiveEvents, Nothing, False)
                     Else
                         items = Archive.GetFiles(archiveEvents, Nothing, False)
                     End If

@@ -607,9 +607,6 @@ Partial Public Class frmMain
             Case "Add"
                 AddFiles()
 
-            Case "Delete"
-                DeleteFiles()
-
             Case "Extract"
                 ExtractArchive()
 
