@@ -90,12 +90,6 @@ Partial Public Class ArchiverWithProgressForm
             DoDeactivate()
             ' A failure to open, scan or update the archive is told, and the form goes as it does
             ' after the work.
-        Catch ex As Xceed.FileSystem.FileSystemIOException
-            MessageBox.Show(Me, "An error occured - " & ex.Message, "Archiving")
-            Me.Dispose()
-        Catch ex As Xceed.FileSystem.ItemIsReadOnlyException
-            MessageBox.Show(Me, "An error occured - " & ex.Message, "Archiving")
-            Me.Dispose()
         Catch ex As Exception
             MessageBox.Show(Me, "An error occured - " & ex.Message, "Archiving")
             Me.Dispose()
